@@ -38,7 +38,7 @@ Partial Public Class frmOverView
         Dim strLogoImage As StringBuilder
         strLogoImage = New StringBuilder
         strLogoImage.Append(clsConstants.g_strPath)
-        strLogoImage.Append("\")
+        strLogoImage.Append(Path.DirectorySeparatorChar)
         strLogoImage.Append(clsConstants.g_strLogoName)
         clsCommon.g_strLogoPath = String.Empty
         clsCommon.g_strLogoPath = strLogoImage.ToString()

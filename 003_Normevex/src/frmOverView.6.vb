@@ -170,12 +170,12 @@ Partial Public Class frmOverView
             Try
                 Dim strBuilder As System.Text.StringBuilder = New System.Text.StringBuilder()
                 strBuilder.Append(Common.clsConstants.g_strPath)
-                strBuilder.Append("\")
+                strBuilder.Append(System.IO.Path.DirectorySeparatorChar)
                 strBuilder.Append(Common.clsConstants.g_strLogoName)
                 Common.clsCommon.g_strLogoPath = String.Empty
                 Common.clsCommon.g_strLogoPath = strBuilder.ToString()
                 ' A missing or unreadable logo is caught here so that the wizard screen still
-                ' opens. The path is g_strPath & "\" & g_strLogoName.
+                ' opens. The path is g_strPath, the platform's separator and g_strLogoName.
                 Me.PictureBox1.Image = System.Drawing.Image.FromFile(Common.clsCommon.g_strLogoPath)
             Catch c As System.Exception
                 MessageBox.Show("Logo can not be displayed")

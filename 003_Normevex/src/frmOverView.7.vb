@@ -789,18 +789,18 @@ Partial Public Class frmOverView
 
             End If
 
-            txtNote1.Text = g_strNote1
-            txtNote2.Text = g_strNote2
-            txtNote3.Text = g_strNote3
+            txtNote1.Text = clsCommon.g_strNote1
+            txtNote2.Text = clsCommon.g_strNote2
+            txtNote3.Text = clsCommon.g_strNote3
 
             ' A non-empty test result is appended to the fourth note.
             If clsTestRes.g_strResult_2 = String.Empty Then
 
-                txtNote4.Text = g_strNote4
+                txtNote4.Text = clsCommon.g_strNote4
 
             Else
 
-                txtNote4.Text = g_strNote4 & clsTestRes.g_strResult_2
+                txtNote4.Text = clsCommon.g_strNote4 & clsTestRes.g_strResult_2
 
             End If
 

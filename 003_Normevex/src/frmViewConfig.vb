@@ -158,7 +158,7 @@ Partial Public Class frmViewConfig
             If g_strSensorIpType = g_strTrans Then
                 lblSensUnit.Text = g_strNotAppl
             Else
-                lblSensUnit.Text = g_strSensUnit
+                lblSensUnit.Text = clsCommon.g_strSensUnit
             End If
 
             ' An internal accelerometer still reports a sensor unit but has no sensitivity.
@@ -168,7 +168,7 @@ Partial Public Class frmViewConfig
             ElseIf g_strSensorIpType = g_strInternalAcc Then
                 lblSensVal.Text = g_strNotAppl
             Else
-                lblSensVal.Text = g_dblSensitivity.ToString & " mV/" & g_strSensUnit
+                lblSensVal.Text = g_dblSensitivity.ToString & " mV/" & clsCommon.g_strSensUnit
             End If
 
             'Measurement Unit/ Custom unti values
@@ -201,7 +201,7 @@ Partial Public Class frmViewConfig
             If g_strSensorIpType = g_strTrans Then
                 lblMode.Text = "Not Applicable"
             Else
-                lblMode.Text = g_strRms
+                lblMode.Text = clsCommon.g_strRms
             End If
 
             ' These models have no shut-down level, so its row is hidden but still filled below.
@@ -230,15 +230,15 @@ Partial Public Class frmViewConfig
             End If
 
 
-            lblNote1.Text = g_strNote1
-            lblNote2.Text = g_strNote2
-            lblNote3.Text = g_strNote3
+            lblNote1.Text = clsCommon.g_strNote1
+            lblNote2.Text = clsCommon.g_strNote2
+            lblNote3.Text = clsCommon.g_strNote3
 
             If clsTestRes.g_strResult_2 = String.Empty Then
-                lblNote4.Text = g_strNote4
+                lblNote4.Text = clsCommon.g_strNote4
             Else
                 ' The test result is appended straight after note 4 with no separator.
-                lblNote4.Text = g_strNote4 & clsTestRes.g_strResult_2
+                lblNote4.Text = clsCommon.g_strNote4 & clsTestRes.g_strResult_2
 
             End If
 
