@@ -118,7 +118,6 @@ Partial Public Class frmOverView
                         Exit Sub
                     End If
                 Else
-                    Application.Exit()
                     Exit Sub
                 End If
             Catch ex As Exception
