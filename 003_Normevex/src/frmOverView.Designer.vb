@@ -1158,7 +1158,6 @@ Partial Class frmOverView
         '
         'frmOverView
         '
-        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(648, 608)
         Me.Controls.Add(Me.grpModel)
         Me.Controls.Add(Me.pnlFilter)
