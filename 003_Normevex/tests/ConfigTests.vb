@@ -1,3 +1,5 @@
+Imports System.IO
+
 <Collection("gui")>
 Public Class ConfigTests
     Private ReadOnly gui As Gui
@@ -6,15 +8,123 @@ Public Class ConfigTests
         Me.gui = gui
     End Sub
 
-    <Fact>
-    Public Sub OverviewYesReadsTheSwitchIntoTheEditor()
+    Private Function Field(ByVal strName As String) As String
+        Return gui.Text(gui.Main, strName)
+    End Function
+
+    Private Sub OverviewFromSwitch()
         gui.Click("mnuOverview")
         gui.Answer("Yes")
-        Gui.WaitFor(Function() gui.Ui(Function() CBool(Gui.Part(gui.Main, "pnlConfig").Visible)))
-        For Each strName As String In {"cmbSensorIpType", "cmbSensorUnit", "cmbSensUnit", "txtSensitivity", "txtFullScale", "txtTripLevels", "txtShutDown", "txtTripTimeDelay", "txtPowerUpDelay", "txtNote1"}
-            Console.WriteLine(strName & "=" & gui.Text(gui.Main, strName))
-        Next
-        Threading.Thread.Sleep(1500)
-        Process.Start("import", "-window root /tmp/s3.png").WaitForExit()
+        Gui.WaitFor(Function() gui.Editing())
+    End Sub
+
+    <Fact>
+    Public Sub OverviewYesReadsTheSwitchIntoTheEditor()
+        OverviewFromSwitch()
+        Assert.Equal(clsConstants.g_strInternalAcc, Field("cmbSensorIpType"))
+        Assert.Equal(clsConstants.g_strIps, Field("cmbSensorUnit"))
+        Assert.Equal("1", Field("txtFullScale"))
+        Assert.Equal("0.5", Field("txtTripLevels"))
+        Assert.Equal("0.8", Field("txtShutDown"))
+        Assert.Equal("3", Field("txtTripTimeDelay"))
+        Assert.Equal("20", Field("txtPowerUpDelay"))
+        Assert.True(gui.Ui(Function() CBool(Gui.Part(gui.Main, "rdbEnergized").Checked)))
+    End Sub
+
+    <Fact>
+    Public Sub OverviewNoLoadsTheDefaultTemplateOrABlankOne()
+        gui.Click("mnuOverview")
+        gui.Answer("No")
+        gui.PickModel("6000SR", "External Sensor")
+        gui.Answer("Yes")
+        Gui.WaitFor(Function() gui.Editing())
+        Assert.Equal(clsConstants.g_strCCAcc, Field("cmbSensorIpType"))
+        Assert.Equal("100", Field("txtSensitivity"))
+        Assert.Equal("1", Field("txtFullScale"))
+        Assert.False(gui.Ui(Function() CBool(Gui.Part(gui.Main, "txtShutDown").Visible)))
+
+        gui.Click("mnuOverview")
+        gui.Answer("No")
+        gui.PickModel("440DR", "Internal Sensor")
+        gui.Answer("No")
+        Gui.WaitFor(Function() gui.Editing())
+        Assert.Equal(clsConstants.g_strInternalAcc, Field("cmbSensorIpType"))
+        Assert.Equal("", Field("txtFullScale"))
+    End Sub
+
+    <Fact>
+    Public Sub TemplatesLoadSaveAndRefuseToOverwriteADefault()
+        Dim strDefaults As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Default_Templates")
+        gui.Click("mnuLoadtemp")
+        gui.ChooseFile(Path.Combine(strDefaults, "440DR_Piezo.txt"), "Open")
+        Gui.WaitFor(Function() gui.Editing())
+        Assert.Equal(clsConstants.g_strCCVelSensor, Field("cmbSensorIpType"))
+        gui.Type(gui.Main, "txtTripTimeDelay", "7")
+        gui.Type(gui.Main, "txtNote2", "Fan end")
+
+        gui.Click("btnSave")
+        gui.ChooseFile(Path.Combine(strDefaults, "440DR_Piezo.txt"), "Save")
+        Assert.Contains("already exists", gui.Answer("OK"))
+        Assert.Contains("Default template can not be overwritten", gui.Answer("OK"))
+
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "normevex-template-" & Process.GetCurrentProcess().Id & ".txt")
+        File.Delete(strFile)
+        gui.Click("mnuSaveTemp")
+        gui.ChooseFile(strFile, "Save")
+        Assert.Equal("Template Saved Successfully", gui.Answer("OK"))
+        Assert.False(gui.Editing())
+
+        gui.Click("mnuLoadtemp")
+        gui.ChooseFile(strFile, "Open")
+        Gui.WaitFor(Function() gui.Editing())
+        Assert.Equal(clsConstants.g_strCCVelSensor, Field("cmbSensorIpType"))
+        Assert.Equal("100", Field("txtSensitivity"))
+        Assert.Equal("7", Field("txtTripTimeDelay"))
+        Assert.Equal("Fan end", Field("txtNote2"))
+        File.Delete(strFile)
+    End Sub
+
+    <Fact>
+    Public Sub TemplateCreateStartsFromTheDefaultTemplate()
+        gui.Click("mnuTempCreate")
+        gui.PickModel("450DR MODULE ONLY", "Internal Sensor")
+        gui.Answer("Yes")
+        Gui.WaitFor(Function() gui.Editing())
+        Assert.Equal(clsConstants.g_strInternalAcc, Field("cmbSensorIpType"))
+        Assert.Equal("0.8", Field("txtShutDown"))
+        Assert.True(gui.Ui(Function() CBool(Gui.Part(gui.Main, "mnuSend").Enabled)))
+    End Sub
+
+    <Fact>
+    Public Sub SendPutsTheEditedConfigurationIntoTheSwitch()
+        OverviewFromSwitch()
+        gui.Type(gui.Main, "txtFullScale", "")
+        Dim iLog As Integer = gui.Log().Length
+        gui.Click("btnSend")
+        Gui.WaitFor(Function() gui.Ui(Function() CType(Gui.Part(gui.Main, "ErrorProvider1"), ErrorProvider).GetError(Gui.Part(gui.Main, "txtFullScale")) <> ""))
+        Gui.WaitFor(Function() gui.Ui(Function() CBool(Gui.Part(gui.Main, "btnSend").Enabled)))
+        Assert.Contains("$01|008|00|00", gui.Log().Substring(iLog))
+        Assert.DoesNotContain("$01|001|", gui.Log().Substring(iLog))
+
+        gui.Type(gui.Main, "txtFullScale", "2.5")
+        gui.Type(gui.Main, "txtTripLevels", "1.2")
+        gui.Type(gui.Main, "txtShutDown", "1.5")
+        gui.Type(gui.Main, "txtNote1", "Sent by button")
+        gui.Click("btnSend")
+        gui.Answer("OK")
+        Assert.Equal("The configuration was sent to the switch.", gui.Answer("OK", 240))
+
+        OverviewFromSwitch()
+        Assert.Equal("2.5", Field("txtFullScale"))
+        Assert.Equal("1.2", Field("txtTripLevels"))
+        Assert.Equal("1.5", Field("txtShutDown"))
+        Assert.Equal("Sent by button", Field("txtNote1"))
+
+        gui.Type(gui.Main, "txtTripTimeDelay", "9")
+        gui.Click("mnuSend")
+        gui.Answer("OK")
+        Assert.Equal("The configuration was sent to the switch.", gui.Answer("OK", 240))
+        OverviewFromSwitch()
+        Assert.Equal("9", Field("txtTripTimeDelay"))
     End Sub
 End Class

@@ -1,5 +1,8 @@
 Imports System.Reflection
 Imports System.Threading
+Imports Xunit.Abstractions
+
+<Assembly: TestCollectionOrderer("Normevex.Tests.CollectionsByName", "Normevex.Tests")>
 
 ''' <summary>
 ''' Starts the program through Module2.main on a thread of its own, with the switch stand-in
@@ -13,15 +16,30 @@ Public NotInheritable Class Gui
     Private ReadOnly uiThread As Thread
 
     Public Sub New()
+        ' The program's folder ends in a separator when it runs on its own, as its code expects;
+        ' the test runner's domain leaves it off.
+        Dim setup As AppDomainSetup = GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain)
+        setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory & IO.Path.DirectorySeparatorChar
         uiThread = New Thread(Sub() RunMain())
         uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
         uiThread.Start()
-        Main = WaitFor(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) TypeOf f Is frmOverView AndAlso f.Visible))
+        Main = WaitFor(Function() Forms().FirstOrDefault(Function(f) TypeOf f Is frmOverView AndAlso f.Visible))
     End Sub
 
     Public Shared Sub RunMain()
         GetType(frmOverView).Assembly.GetType("Normevex.Module2").GetMethod("main").Invoke(Nothing, Nothing)
     End Sub
+
+    ''' <summary>The open forms, read while the program's thread may open and close others.</summary>
+    Public Shared Function Forms() As Form()
+        Do
+            Try
+                Return Application.OpenForms.Cast(Of Form).ToArray()
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
+    End Function
 
     Public Shared Function WaitFor(Of T)(ByVal condition As Func(Of T), Optional ByVal seconds As Integer = 60) As T
         Dim limit As Date = Date.Now.AddSeconds(seconds)
@@ -65,20 +83,50 @@ Public NotInheritable Class Gui
 
     ''' <summary>The open form of this type, once it is shown.</summary>
     Public Function Window(Of T As Form)() As T
-        Return WaitFor(Function() Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) Ui(Function() f.Visible)))
+        Return WaitFor(Function() Forms().OfType(Of T).FirstOrDefault(Function(f) Ui(Function() f.Visible)))
     End Function
 
     ''' <summary>Waits for a message box, presses the button and returns the box's text.</summary>
     Public Function Answer(ByVal strButton As String, Optional ByVal seconds As Integer = 60) As String
-        Dim box As Form = WaitFor(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible), seconds)
+        Dim box As Form = WaitFor(Function() Forms().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible), seconds)
         Dim strMessage As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
         box.Invoke(New MethodInvoker(Sub() box.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = strButton).PerformClick()))
-        WaitFor(Function() Not Application.OpenForms.Cast(Of Form).Contains(box))
+        WaitFor(Function() Not Forms().Contains(box))
         Return strMessage
     End Function
 
+    ''' <summary>Types a path into the open file dialog and presses its Open or Save button.</summary>
+    Public Sub ChooseFile(ByVal strPath As String, ByVal strButton As String)
+        Dim dialog As Form = WaitFor(Function() Forms().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible))
+        dialog.BeginInvoke(New MethodInvoker(Sub()
+                                            dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strPath
+                                            dialog.Controls.OfType(Of Button).First(Function(b) b.Text = strButton).PerformClick()
+                                        End Sub))
+    End Sub
+
+    ''' <summary>Picks model and sensor in the main window's model panel and presses OK.</summary>
+    Public Sub PickModel(ByVal strModel As String, ByVal strSensor As String, Optional ByVal frm As Form = Nothing)
+        frm = If(frm, Main)
+        WaitFor(Function() Ui(Function() CBool(Part(frm, "grpModel").Visible)))
+        Type(frm, "cmbModel", strModel)
+        Type(frm, "cmbSensorTypeInp", strSensor)
+        Click(frm, "btnModelOK")
+    End Sub
+
+    Public Function Editing() As Boolean
+        Return Ui(Function() CBool(Part(Main, "pnlConfig").Visible AndAlso Part(Main, "grpConfiguration").Visible))
+    End Function
+
+    Public Function Log() As String
+        Return IO.File.ReadAllText(New clsGlobal().FILENAME)
+    End Function
+
+    Public Function Ended() As Boolean
+        Return uiThread.Join(10000)
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
-        Click("mnuExit")
+        If uiThread.IsAlive Then Click("mnuExit")
         For i As Integer = 1 To 3
             If Not uiThread.IsAlive Then Exit For
             Try
@@ -86,12 +134,38 @@ Public NotInheritable Class Gui
             Catch ex As TimeoutException
             End Try
         Next
-        Assert.True(uiThread.Join(10000))
+        uiThread.Join(10000)
+        ' The next program started in this process may take the single-instance mutex again.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Switch.Dispose()
     End Sub
+End Class
+
+<CollectionDefinition("exit")>
+Public Class ExitCollection
+    Implements ICollectionFixture(Of Gui)
 End Class
 
 <CollectionDefinition("gui")>
 Public Class GuiCollection
     Implements ICollectionFixture(Of Gui)
+End Class
+
+''' <summary>
+''' The wizard leaves its windows open over the main one, so it runs in a program of its own, last:
+''' under Mono the dialog loops it leaves outlive Application.Exit, and that program keeps the
+''' single-instance mutex.
+''' </summary>
+<CollectionDefinition("wizard")>
+Public Class WizardCollection
+    Implements ICollectionFixture(Of Gui)
+End Class
+
+Public Class CollectionsByName
+    Implements ITestCollectionOrderer
+
+    Public Function OrderTestCollections(ByVal collections As IEnumerable(Of ITestCollection)) As IEnumerable(Of ITestCollection) Implements ITestCollectionOrderer.OrderTestCollections
+        Return collections.OrderBy(Function(c) c.DisplayName)
+    End Function
 End Class

@@ -33,6 +33,8 @@ Public Class StartTests
             Assert.Equal("Switch USB Communication Error...", gui.Answer("OK"))
         Finally
             gui.Switch.Start()
+            ' The device watcher reads the switch that came back; let it finish first.
+            Gui.WaitFor(Function() clsCommon.g_blConfigLoaded)
         End Try
     End Sub
 End Class
