@@ -50,7 +50,6 @@ Public Class frmTestResult
             dtStatus = New DataTable
             dtStatus.Columns.Add("Test")
             dtStatus.Columns.Add("Status")
-            DataGrid1.DataSource = dtStatus
 
             strResult = ReadResult()
 
@@ -58,6 +57,7 @@ Public Class frmTestResult
             dr(0) = strTest
             dr(1) = strResult
             dtStatus.Rows.Add(dr)
+            DataGrid1.DataSource = dtStatus
 
             setGridStyle()
 

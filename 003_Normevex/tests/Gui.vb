@@ -24,6 +24,8 @@ Public NotInheritable Class Gui
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.IsBackground = True
         uiThread.Start()
+        ' Windows Forms is first touched by the program's own thread, as when it runs alone.
+        WaitFor(Function() clsCommon.g_blApplicationStarted)
         Main = WaitFor(Function() Forms().FirstOrDefault(Function(f) TypeOf f Is frmOverView AndAlso f.Visible))
     End Sub
 

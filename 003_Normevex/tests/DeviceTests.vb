@@ -1,0 +1,104 @@
+<Collection("gui")>
+Public Class DeviceTests
+    Private ReadOnly gui As Gui
+
+    Public Sub New(ByVal gui As Gui)
+        Me.gui = gui
+    End Sub
+
+    Private Function Shown(ByVal frm As Form, ByVal strName As String) As Boolean
+        Return gui.Ui(Function() CBool(Gui.Part(frm, strName).Visible))
+    End Function
+
+    <Fact>
+    Public Sub CurrentConfigurationShowsTheSwitch()
+        gui.Click("mnuCurrConfig")
+        Dim frm As frmViewConfig = gui.Window(Of frmViewConfig)()
+        Assert.Equal(clsConstants.g_strInternalAcc, gui.Text(frm, "lblSensor"))
+        Assert.StartsWith(clsCommon.g_dblFullScale.ToString() & " ", gui.Text(frm, "lblFullS"))
+        Assert.EndsWith(" Sec", gui.Text(frm, "lblTrip"))
+        Assert.True(Shown(frm, "lblShutVl"))
+        gui.Click(frm, "btnClose")
+        Gui.WaitFor(Function() Not gui.Ui(Function() frm.Visible))
+    End Sub
+
+    ''' <summary>Chooses a test (name, value pairs; True checks a radio or check box) and presses Test.</summary>
+    Private Sub RunTest(ByVal frm As Test, ParamArray ByVal choices() As Object)
+        frm.Invoke(New MethodInvoker(Sub()
+                                         For i As Integer = 0 To choices.Length - 1 Step 2
+                                             Gui.Part(frm, CStr(choices(i))).Checked = choices(i + 1)
+                                         Next
+                                     End Sub))
+        gui.Click(frm, "btnTest")
+    End Sub
+
+    ''' <summary>The status that frmTestResult shows, then its OK button.</summary>
+    Private Function Result() As String
+        Dim frmResult As frmTestResult = gui.Window(Of frmTestResult)()
+        Threading.Thread.Sleep(1500)
+        Dim strStatus As String = gui.Ui(Function() CType(CType(Gui.Part(frmResult, "DataGrid1"), DataGrid).DataSource, DataTable).Rows(0)(1).ToString())
+        gui.Click(frmResult, "btnOk")
+        Gui.WaitFor(Function() Not gui.Ui(Function() frmResult.Visible))
+        Return strStatus
+    End Function
+
+    <Fact>
+    Public Sub DiagnosticsRunEveryTest()
+        Dim iLog As Integer = gui.Log().Length
+        gui.Click("mnuStart")
+        Dim frm As Test = gui.Window(Of Test)()
+        Assert.True(Shown(frm, "chkShut"))
+
+        RunTest(frm, "rdbRelay", True, "chkShut", True)
+        Assert.Equal("Did the relay switch?", gui.Answer("Yes"))
+        RunTest(frm, "rdbDisplay", True, "rdbAllOn", True)
+        gui.Answer("No")
+        gui.Window(Of frmMessage)()
+        Gui.WaitFor(Function() gui.Forms().OfType(Of frmMessage).All(Function(f) Not gui.Ui(Function() f.Visible)))
+        RunTest(frm, "rdbCurrent", True, "rdbTwelve", True)
+        Assert.Equal("Confirm current output generated is 12mA?", gui.Answer("Yes"))
+        RunTest(frm, "rdbDigital", True, "rdbBypass", True)
+        Assert.Equal("Bypass Active", Result())
+        RunTest(frm, "rdbKey", True, "rdbDownArrow", True)
+        Assert.Equal("Down Key Pressed", Result())
+        RunTest(frm, "rdbPower", True, "rdb24V", True)
+        Assert.Equal("24 V Supply OK", Result())
+        RunTest(frm, "rdbSelf", True)
+        Assert.Equal("Self Test Passed", Result())
+        RunTest(frm, "rdbLED", True, "rdbAlarmOn", True)
+        Assert.Equal("Confirm the ALM LED is yellow?", gui.Answer("Yes"))
+
+        gui.Click(frm, "btnCancel")
+        gui.Answer("OK")
+        Gui.WaitFor(Function() Not gui.Ui(Function() frm.Visible))
+        Dim strLog As String = gui.Log().Substring(iLog)
+        For Each strCommand As String In {"$02|011|01", "$02|001|02|01", "$02|001|02|02", "$02|003|01", "$02|003|02", "$02|005|03", "$02|005|01", "$02|002|01", "$02|004|03", "$02|008|01", "$02|006|01", "$02|006|02", "$02|010|02|01", "$02|010|02|02", "$02|011|02"}
+            Assert.Contains(" Sent >  " & strCommand & Environment.NewLine, strLog)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub UnpluggingAndPluggingTheSwitchIsNoticed()
+        gui.Click("mnuShowInfo")
+        Gui.WaitFor(Function() gui.Text(gui.Main, "lblSerialNumber") = "4711")
+        gui.Click("Button2")
+        gui.Switch.Stop()
+        Gui.WaitFor(Function() clsCommon.g_strSerialNo = String.Empty AndAlso Not clsCommon.g_blConfigLoaded)
+        gui.Switch.Start()
+        Gui.WaitFor(Function() clsCommon.g_blConfigLoaded AndAlso clsCommon.g_strSerialNo = "4711")
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsItsPanelAndHelpIsAskedFor()
+        gui.Click("mnuAbout")
+        Gui.WaitFor(Function() Shown(gui.Main, "pnlAboutHelp"))
+        gui.Click("btnCloseHelp")
+        Gui.WaitFor(Function() Not Shown(gui.Main, "pnlAboutHelp"))
+
+        ' Help.ShowHelp finds no help viewer here; the program asks for it and carries on.
+        gui.Click("mnuShowHelp")
+        Threading.Thread.Sleep(1000)
+        Assert.DoesNotContain(gui.Forms(), Function(f) f.GetType().Name = "MessageBoxForm")
+        Assert.False(Shown(gui.Main, "pnlConfig"))
+    End Sub
+End Class
