@@ -36,6 +36,8 @@ Public NotInheritable Class SwitchFixture
     Public Sub [Stop]()
         Process.Start("kill", process.Id.ToString()).WaitForExit()
         process.WaitForExit()
+        ' The device watcher looks at the ports folder every half second; let it see the switch gone.
+        Thread.Sleep(1000)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

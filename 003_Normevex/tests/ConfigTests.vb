@@ -1,6 +1,6 @@
 Imports System.IO
 
-<Collection("gui")>
+<Collection("1 main window")>
 Public Class ConfigTests
     Private ReadOnly gui As Gui
 

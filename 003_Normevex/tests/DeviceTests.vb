@@ -1,4 +1,4 @@
-<Collection("gui")>
+<Collection("1 main window")>
 Public Class DeviceTests
     Private ReadOnly gui As Gui
 
@@ -89,16 +89,14 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
-    Public Sub AboutShowsItsPanelAndHelpIsAskedFor()
+    Public Sub AboutShowsItsPanelAndHelpAsksForItsFile()
         gui.Click("mnuAbout")
         Gui.WaitFor(Function() Shown(gui.Main, "pnlAboutHelp"))
         gui.Click("btnCloseHelp")
         Gui.WaitFor(Function() Not Shown(gui.Main, "pnlAboutHelp"))
 
-        ' Help.ShowHelp finds no help viewer here; the program asks for it and carries on.
+        ' Help.ShowHelp asks for the program's help file; Mono has no viewer for it here and says so.
         gui.Click("mnuShowHelp")
-        Threading.Thread.Sleep(1000)
-        Assert.DoesNotContain(gui.Forms(), Function(f) f.GetType().Name = "MessageBoxForm")
-        Assert.False(Shown(gui.Main, "pnlConfig"))
+        Assert.Contains("""PC_Software.chm""", gui.Answer("OK"))
     End Sub
 End Class

@@ -1,6 +1,6 @@
 Imports System.Threading
 
-<Collection("exit")>
+<Collection("2 exit")>
 Public Class ExitTests
     Private ReadOnly gui As Gui
 

@@ -2,6 +2,8 @@ Imports System.Reflection
 Imports System.Threading
 Imports Xunit.Abstractions
 
+' Collections run in the order of their names: each starts the program anew, and the device
+' watcher of a program that has ended goes on reading the switch when it is plugged in.
 <Assembly: TestCollectionOrderer("Normevex.Tests.CollectionsByName", "Normevex.Tests")>
 
 ''' <summary>
@@ -20,6 +22,8 @@ Public NotInheritable Class Gui
         ' the test runner's domain leaves it off.
         Dim setup As AppDomainSetup = GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(AppDomain.CurrentDomain)
         setup.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory & IO.Path.DirectorySeparatorChar
+        ' A program started anew has not been exited yet, whatever one before it in this process did.
+        clsCommon.g_blApplicationExited_M = False
         uiThread = New Thread(Sub() RunMain())
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.IsBackground = True
@@ -144,12 +148,12 @@ Public NotInheritable Class Gui
     End Sub
 End Class
 
-<CollectionDefinition("exit")>
+<CollectionDefinition("2 exit")>
 Public Class ExitCollection
     Implements ICollectionFixture(Of Gui)
 End Class
 
-<CollectionDefinition("gui")>
+<CollectionDefinition("1 main window")>
 Public Class GuiCollection
     Implements ICollectionFixture(Of Gui)
 End Class
@@ -159,7 +163,7 @@ End Class
 ''' under Mono the dialog loops it leaves outlive Application.Exit, and that program keeps the
 ''' single-instance mutex.
 ''' </summary>
-<CollectionDefinition("wizard")>
+<CollectionDefinition("3 wizard")>
 Public Class WizardCollection
     Implements ICollectionFixture(Of Gui)
 End Class

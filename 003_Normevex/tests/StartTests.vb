@@ -1,4 +1,4 @@
-<Collection("gui")>
+<Collection("1 main window")>
 Public Class StartTests
     Private ReadOnly gui As Gui
 

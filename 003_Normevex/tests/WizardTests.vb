@@ -1,4 +1,4 @@
-<Collection("wizard")>
+<Collection("3 wizard")>
 Public Class WizardTests
     Private ReadOnly gui As Gui
 

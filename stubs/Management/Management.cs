@@ -76,7 +76,9 @@ namespace System.Management
                     string now = string.Join("\n", PortsFolder.Names());
                     if (now == last) continue;
                     last = now;
-                    EventArrived?.Invoke(this, new EventArrivedEventArgs());
+                    // As WMI does, a handler's failure does not stop the events that follow.
+                    try { EventArrived?.Invoke(this, new EventArrivedEventArgs()); }
+                    catch (Exception) { }
                 }
             }) { IsBackground = true };
             watcher.Start();
