@@ -19,12 +19,12 @@ Public NotInheritable Class SwitchFixture
         Start()
     End Sub
 
-    Public Sub Start()
+    Public Sub Start(Optional ByVal strModel As String = "440DR")
         Dim root As String = AppDomain.CurrentDomain.BaseDirectory
         While Not File.Exists(Path.Combine(root, "stubs", "switch.sh"))
             root = Path.GetDirectoryName(root)
         End While
-        process = Process.Start(New ProcessStartInfo("bash", """" & Path.Combine(root, "stubs", "switch.sh") & """ 1 440DR 4711 3 ""Version 1.2""") With {.UseShellExecute = False})
+        process = Process.Start(New ProcessStartInfo("bash", """" & Path.Combine(root, "stubs", "switch.sh") & """ 1 " & strModel & " 4711 3 ""Version 1.2""") With {.UseShellExecute = False})
         For i As Integer = 1 To 100
             If File.Exists(Path.Combine(Ports, "USB - Serial Port (COM1)")) Then Exit For
             Thread.Sleep(100)

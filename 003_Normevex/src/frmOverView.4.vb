@@ -180,6 +180,7 @@ Partial Public Class frmOverView
       If (MessageBox.Show(objGlobal.GetMessage("SIGN_OUT"), objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)) = DialogResult.OK Then
         ' Closes main application
         clsCommon.g_blApplicationStarted = False
+        clsCommon.g_blApplicationExited_M = True
         Application.Exit()
       End If
     Catch ex As Exception
@@ -240,6 +241,7 @@ Partial Public Class frmOverView
             ' list is rebuilt, so the lists match the device.
             clsCommon.g_strSensorSelected = clsCommon.g_strSensorIpType
             clsCommon.g_strModelSelected = clsCommon.g_strModelNo
+            clsCommon.g_blModelNumberSelected_SR = clsCommon.g_blModelNumber_SR
             objGlobal.Reload_SensorArray(clsCommon.g_strSensorIpType)
             AdjustRelaysAndSensor()
             Me.cmbSensorIpType.Refresh()
@@ -269,6 +271,7 @@ Partial Public Class frmOverView
             objGlobal.ParseConfiguration(clsTestRes.g_strResult)
             clsCommon.g_strSensorSelected = clsCommon.g_strSensorIpType
             clsCommon.g_strModelSelected = clsCommon.g_strModelNo
+            clsCommon.g_blModelNumberSelected_SR = clsCommon.g_blModelNumber_SR
 
 
             'Check modelNo and sensortype

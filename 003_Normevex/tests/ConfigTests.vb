@@ -96,6 +96,22 @@ Public Class ConfigTests
     End Sub
 
     <Fact>
+    Public Sub SendAfterOverviewYesAcceptsASingleRelaySwitch()
+        gui.Switch.Stop()
+        gui.Switch.Start("440SR")
+        Try
+            Gui.WaitFor(Function() clsCommon.g_blConfigLoaded)
+            OverviewFromSwitch()
+            gui.Click("btnSend")
+            Assert.Equal("Do you want to send this configuration to the switch?", gui.Answer("Cancel"))
+        Finally
+            gui.Switch.Stop()
+            gui.Switch.Start()
+            Gui.WaitFor(Function() clsCommon.g_blConfigLoaded)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SendPutsTheEditedConfigurationIntoTheSwitch()
         OverviewFromSwitch()
         gui.Type(gui.Main, "txtFullScale", "")

@@ -22,8 +22,7 @@ Public Class ExitTests
         Assert.True(gui.Ui(Function() gui.Main.Visible))
 
         gui.Click("mnuExit")
-        gui.Answer("OK")
-        gui.Answer("OK")
+        Assert.Equal("Do you want to exit the application?", gui.Answer("OK"))
         Assert.True(gui.Ended())
     End Sub
 End Class
