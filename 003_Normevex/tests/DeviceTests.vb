@@ -67,6 +67,7 @@ Public Class DeviceTests
         Assert.Equal("Self Test Passed", Result())
         RunTest(frm, "rdbLED", True, "rdbAlarmOn", True)
         Assert.Equal("Confirm the ALM LED is yellow?", gui.Answer("Yes"))
+        Gui.WaitFor(Function() gui.Log().Substring(iLog).Contains(" Sent >  $02|010|02|02" & Environment.NewLine))
 
         gui.Click(frm, "btnCancel")
         gui.Answer("OK")
