@@ -22,6 +22,20 @@ Public Class DeviceTests
         Gui.WaitFor(Function() Not gui.Ui(Function() frm.Visible))
     End Sub
 
+    <Fact>
+    Public Sub PrintLeavesTheProgramRunning()
+        gui.Click("mnuCurrConfig")
+        Dim frm As frmViewConfig = gui.Window(Of frmViewConfig)()
+        gui.Click(frm, "btnPrint")
+        ' Mono's print dialog; with no printer here, printing fails and the window closes.
+        Dim dialog As Form = Gui.WaitFor(Function() Gui.Forms().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible))
+        dialog.BeginInvoke(New MethodInvoker(Sub() dialog.AcceptButton.PerformClick()))
+        Gui.WaitFor(Function() Not gui.Ui(Function() frm.Visible))
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        Assert.True(gui.Ui(Function() gui.Main.Visible))
+    End Sub
+
     ''' <summary>Chooses a test (name, value pairs; True checks a radio or check box) and presses Test.</summary>
     Private Sub RunTest(ByVal frm As Test, ParamArray ByVal choices() As Object)
         frm.Invoke(New MethodInvoker(Sub()
@@ -90,14 +104,24 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
-    Public Sub AboutShowsItsPanelAndHelpAsksForItsFile()
+    Public Sub AboutShowsItsPanelAndHelpOpensItsFile()
         gui.Click("mnuAbout")
         Gui.WaitFor(Function() Shown(gui.Main, "pnlAboutHelp"))
         gui.Click("btnCloseHelp")
         Gui.WaitFor(Function() Not Shown(gui.Main, "pnlAboutHelp"))
 
-        ' Help.ShowHelp asks for the program's help file; Mono has no viewer for it here and says so.
+        ' Help.ShowHelp hands the help file to the viewer that MONO_HELP_VIEWER names: here a script
+        ' that writes down the file it was given, as seen from where it runs.
+        Dim strGiven As String = IO.Path.Combine(IO.Path.GetTempPath(), "normevex-help-" & Process.GetCurrentProcess().Id)
+        IO.File.Delete(strGiven)
+        IO.File.WriteAllText(strGiven & ".sh", "#!/bin/sh" & vbLf & "echo ""$PWD/$1"" > """ & strGiven & """" & vbLf)
+        Process.Start("chmod", "+x """ & strGiven & ".sh""").WaitForExit()
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", strGiven & ".sh")
         gui.Click("mnuShowHelp")
-        Assert.Contains("""PC_Software.chm""", gui.Answer("OK"))
+        Dim strFile As String = Gui.WaitFor(Function() If(IO.File.Exists(strGiven) AndAlso IO.File.ReadAllText(strGiven).EndsWith(vbLf), IO.File.ReadAllText(strGiven).Trim(), Nothing))
+        Assert.EndsWith("/PC_Software.chm", strFile)
+        Assert.True(IO.File.Exists(strFile))
+        IO.File.Delete(strGiven)
+        IO.File.Delete(strGiven & ".sh")
     End Sub
 End Class
