@@ -57,7 +57,8 @@ Public Class ConfigTests
         Dim strDefaults As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Default_Templates")
         gui.Click("mnuLoadtemp")
         gui.ChooseFile(Path.Combine(strDefaults, "440DR_Piezo.txt"), "Open")
-        Gui.WaitFor(Function() gui.Editing())
+        ' The editor may still show what an earlier test left in it until the template is read.
+        Gui.WaitFor(Function() gui.Editing() AndAlso Field("cmbSensorIpType") = clsConstants.g_strCCVelSensor)
         Assert.Equal(clsConstants.g_strCCVelSensor, Field("cmbSensorIpType"))
         gui.Type(gui.Main, "txtTripTimeDelay", "7")
         gui.Type(gui.Main, "txtNote2", "Fan end")
