@@ -96,6 +96,7 @@ Public NotInheritable Class Gui
     Public Function Answer(ByVal strButton As String, Optional ByVal seconds As Integer = 60) As String
         Dim box As Form = WaitFor(Function() Forms().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible), seconds)
         Dim strMessage As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
+        Assert.True(box.Controls.OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = strButton), "The open message box """ & strMessage & """ has no button " & strButton)
         box.Invoke(New MethodInvoker(Sub() box.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = strButton).PerformClick()))
         WaitFor(Function() Not Forms().Contains(box))
         Return strMessage
