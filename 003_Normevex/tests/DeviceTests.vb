@@ -36,8 +36,14 @@ Public Class DeviceTests
         Assert.True(gui.Ui(Function() gui.Main.Visible))
     End Sub
 
+    ''' <summary>Waits until the Test window's last run has ended: its Test and Load handlers set the arrow cursor last.</summary>
+    Private Sub Idle(ByVal frm As Test)
+        Gui.WaitFor(Function() gui.Ui(Function() frm.Cursor = Cursors.Arrow))
+    End Sub
+
     ''' <summary>Chooses a test (name, value pairs; True checks a radio or check box) and presses Test.</summary>
     Private Sub RunTest(ByVal frm As Test, ParamArray ByVal choices() As Object)
+        Idle(frm)
         frm.Invoke(New MethodInvoker(Sub()
                                          For i As Integer = 0 To choices.Length - 1 Step 2
                                              Gui.Part(frm, CStr(choices(i))).Checked = choices(i + 1)
@@ -81,7 +87,8 @@ Public Class DeviceTests
         Assert.Equal("Self Test Passed", Result())
         RunTest(frm, "rdbLED", True, "rdbAlarmOn", True)
         Assert.Equal("Confirm the ALM LED is yellow?", gui.Answer("Yes"))
-        Gui.WaitFor(Function() gui.Log().Substring(iLog).Contains(" Sent >  $02|010|02|02" & Environment.NewLine))
+        ' Cancel only once the LED test, which switches the LED off after the answer, has ended.
+        Idle(frm)
 
         gui.Click(frm, "btnCancel")
         gui.Answer("OK")
