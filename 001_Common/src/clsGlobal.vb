@@ -669,6 +669,7 @@ Public Class clsGlobal
             oReader.Close()
 
         Catch exp As Exception
+            If oReader IsNot Nothing Then oReader.Close()
             Throw New System.IO.FileLoadException("Invalid Template")
         End Try
 
@@ -1362,7 +1363,7 @@ Public Class clsGlobal
             Dim strMemory As String = String.Empty
             Dim strAfterDot As String = String.Empty
             Dim iLoop As Integer = 0
-            Dim iPointLoc As Integer = 0
+            Dim iPointLoc As Integer = -1
 
             While iLoop < strVal.Length
                 If strVal(iLoop) = "." Then
@@ -1374,7 +1375,7 @@ Public Class clsGlobal
 
             iLoop = iPointLoc + 1
 
-            If iPointLoc = 0 Then
+            If iPointLoc = -1 Then
                 Return True
             Else
 
@@ -2273,7 +2274,7 @@ Public Class clsGlobal
             Dim strMemory As String = String.Empty
             Dim strAfterDot As String = String.Empty
             Dim iLoop As Integer = 0
-            Dim iPointLoc As Integer = 0
+            Dim iPointLoc As Integer = -1
 
             While iLoop < strVal.Length
                 If strVal(iLoop) = "." Then
@@ -2285,7 +2286,7 @@ Public Class clsGlobal
 
             iLoop = iPointLoc + 1
 
-            If iPointLoc = 0 Then
+            If iPointLoc = -1 Then
                 Return True
             Else
 
@@ -2337,7 +2338,7 @@ Public Class clsGlobal
             Dim strMemory As String = String.Empty
             Dim strAfterDot As String = String.Empty
             Dim iLoop As Integer = 0
-            Dim iPointLoc As Integer = 0
+            Dim iPointLoc As Integer = -1
 
             While iLoop < strVal.Length
                 If strVal(iLoop) = "." Then
@@ -2349,7 +2350,7 @@ Public Class clsGlobal
 
             iLoop = iPointLoc + 1
 
-            If iPointLoc = 0 Then
+            If iPointLoc = -1 Then
                 Return True
             Else
 
@@ -2380,6 +2381,7 @@ Public Class clsGlobal
     Public Function SendToSwitch(ByVal strCommand As String, ByVal intWait As Integer, ByVal strMsg As String) As Boolean
         Dim iSent, iLen As Integer
         Dim iCount As Integer = 0
+        Dim blParsed As Boolean = False
         Dim strThirdChar, strTwo, strPara As String
         strThirdChar = String.Empty
         strTwo = String.Empty
@@ -2442,6 +2444,7 @@ Public Class clsGlobal
                 WriteLogFile(" Received >  " & [Global].clsTestRes.g_strResult)
 
                 If objDriver.ParseResult(1) = True Then
+                    blParsed = True
                     Exit While
                 Else
                     ' iSent counts failed attempts, and each retry reopens the port after a 2 s
@@ -2458,8 +2461,8 @@ Public Class clsGlobal
             End While
             objDriver.CloseConn()
 
-            ' True only when iSent stayed below 3.
-            If iSent < 3 Then
+            ' True only when an attempt got a reply that ParseResult accepted.
+            If blParsed Then
                 Return True
             Else
 

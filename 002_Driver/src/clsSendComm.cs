@@ -227,8 +227,13 @@ namespace Driver
             {
                 // InStr returns the 1-based position of '<', and GetChar is also 1-based, so
                 // response[0] is '<' and response[1] and response[2] are the two status
-                // characters. For "ABC<00>", bufferPtr is 4 and both are '0'.
+                // characters. For "ABC<00>", bufferPtr is 4 and both are '0'. A reply without
+                // '<', or without three characters after it, fails.
                 bufferPtr = Strings.InStr(1, p_1, "<", CompareMethod.Binary);
+                if (bufferPtr == 0 || bufferPtr + 3 > p_1.Length)
+                {
+                    return false;
+                }
                 response[0] = Strings.GetChar(p_1, bufferPtr);
                 response[1] = Strings.GetChar(p_1, bufferPtr + 1);
                 response[2] = Strings.GetChar(p_1, bufferPtr + 2);

@@ -46,6 +46,10 @@ namespace Driver.Tests
             clsTestRes.g_strResult = "x<00>a<00>b";
             Assert.True(rs232.ParseResult(1));
             Assert.Equal("xab", clsTestRes.g_strResult);
+            clsTestRes.g_strResult = "Switch is Ready.";
+            Assert.False(rs232.ParseResult(1));
+            clsTestRes.g_strResult = "ok<00";
+            Assert.False(rs232.ParseResult(1));
             clsTestRes.g_strResult = "";
             Assert.False(rs232.ParseResult(1));
             Assert.True(rs232.ParseResult(0));

@@ -293,7 +293,7 @@ Public Class frmFullScale
             Call ClearErrors()
 
             If Common.clsCommon.g_blCustomSelected Then
-                If txtLowRange.Text = String.Empty Then
+                If txtLowRange.Text = String.Empty Or txtLowRange.Text = "-" Or txtLowRange.Text = "." Then
 
                     ErrorProvider1.SetError(txtLowRange, objGlobal.GetMessage("ENTER_LOWER"))
                     ValueErr = 1
@@ -491,6 +491,9 @@ Public Class frmFullScale
 
                             Case Common.clsConstants.g_strMss
                                 Common.clsCommon.g_dblFullScale_In_g_For_Compare = Common.clsConstants.g_dblSensitivity_For_FS_Calculation / dblMm / 1.414
+                                ' The sensor's sensitivity is in m/s², so the limit is divided by 9.81 to
+                                ' convert it to g, as at load.
+                                Common.clsCommon.g_dblFullScale_In_g_For_Compare = Common.clsCommon.g_dblFullScale_In_g_For_Compare / 9.81
                                 Common.clsCommon.g_dblFullScale_Allowable_In_g = Math.Min(Common.clsCommon.g_dblFullScale_In_g_For_Compare, Common.clsConstants.g_dblFullScale_In_g_For_Comparison_2)
                                 dblMax_FS = Fix(Common.clsCommon.g_dblFullScale_Allowable_In_g)
 
@@ -516,6 +519,9 @@ Public Class frmFullScale
 
                             Case Common.clsConstants.g_strMss
                                 Common.clsCommon.g_dblFullScale_In_g_For_Compare = Common.clsConstants.g_dblSensitivity_For_FS_Calculation / dblMm
+                                ' The sensor's sensitivity is in m/s², so the limit is divided by 9.81 to
+                                ' convert it to g, as at load.
+                                Common.clsCommon.g_dblFullScale_In_g_For_Compare = Common.clsCommon.g_dblFullScale_In_g_For_Compare / 9.81
                                 Common.clsCommon.g_dblFullScale_Allowable_In_g = Math.Min(Common.clsCommon.g_dblFullScale_In_g_For_Compare, Common.clsConstants.g_dblFullScale_In_g_For_Comparison_2)
 
                                 dblMax_FS = Fix(Common.clsCommon.g_dblFullScale_Allowable_In_g)
@@ -546,6 +552,9 @@ Public Class frmFullScale
                             Case Common.clsConstants.g_strG
 
                                 Common.clsCommon.g_dblFullScale_In_mss_For_Compare = Common.clsConstants.g_dblSensitivity_For_FS_Calculation / dblMss / 1.414
+                                ' The sensor's sensitivity is in g, so the limit is multiplied by 9.81 to
+                                ' convert it to m/s², as at load.
+                                Common.clsCommon.g_dblFullScale_In_mss_For_Compare = Common.clsCommon.g_dblFullScale_In_mss_For_Compare * 9.81
                                 Common.clsCommon.g_dblFullScale_Allowable_In_mss = Math.Min(Common.clsCommon.g_dblFullScale_In_mss_For_Compare, Common.clsConstants.g_dblFullScale_In_mss_For_Comparison_2)
                                 dblMax_FS = Fix(Common.clsCommon.g_dblFullScale_Allowable_In_mss)
 
@@ -571,6 +580,9 @@ Public Class frmFullScale
                             Case Common.clsConstants.g_strG
 
                                 Common.clsCommon.g_dblFullScale_In_mss_For_Compare = Common.clsConstants.g_dblSensitivity_For_FS_Calculation / dblMss
+                                ' The sensor's sensitivity is in g, so the limit is multiplied by 9.81 to
+                                ' convert it to m/s², as at load.
+                                Common.clsCommon.g_dblFullScale_In_mss_For_Compare = Common.clsCommon.g_dblFullScale_In_mss_For_Compare * 9.81
                                 Common.clsCommon.g_dblFullScale_Allowable_In_mss = Math.Min(Common.clsCommon.g_dblFullScale_In_mss_For_Compare, Common.clsConstants.g_dblFullScale_In_mss_For_Comparison_2)
                                 dblMax_FS = Fix(Common.clsCommon.g_dblFullScale_Allowable_In_mss)
 
@@ -1416,7 +1428,7 @@ Public Class frmFullScale
                     dblLowerRange = 0
                 End If
 
-                If txtTripLevels.Text <> String.Empty And txtTripLevels.Text <> "." Then
+                If txtTripLevels.Text <> String.Empty And txtTripLevels.Text <> "." And txtTripLevels.Text <> "-" Then
                     dblAlarmlvl = Convert.ToDouble(txtTripLevels.Text)
                 Else
                     dblAlarmlvl = 0
@@ -1780,7 +1792,7 @@ Public Class frmFullScale
                 Case Else
                     Dim dblLowerValue As Double
 
-                    If txtLowRange.Text <> String.Empty Then
+                    If txtLowRange.Text <> String.Empty And txtLowRange.Text <> "-" And txtLowRange.Text <> "." Then
                         dblLowerValue = Convert.ToDouble(txtLowRange.Text)
                     End If
 
@@ -1944,7 +1956,7 @@ Public Class frmFullScale
                 Case Else
                     Dim dblLowerValue As Double
 
-                    If txtLowRange.Text <> String.Empty Then
+                    If txtLowRange.Text <> String.Empty And txtLowRange.Text <> "-" And txtLowRange.Text <> "." Then
                         dblLowerValue = Convert.ToDouble(txtLowRange.Text)
                     End If
 
@@ -2081,7 +2093,7 @@ Public Class frmFullScale
                     End If
                 Case Else
 
-                    If txtLowRange.Text <> String.Empty Then
+                    If txtLowRange.Text <> String.Empty And txtLowRange.Text <> "-" And txtLowRange.Text <> "." Then
                         dblLowerValue = Convert.ToDouble(txtLowRange.Text)
                     End If
 
@@ -2213,7 +2225,7 @@ Public Class frmFullScale
 
                     End If
                 Case Else
-                    If txtLowRange.Text <> String.Empty Then
+                    If txtLowRange.Text <> String.Empty And txtLowRange.Text <> "-" And txtLowRange.Text <> "." Then
                         dblLowerValue = Convert.ToDouble(txtLowRange.Text)
                     End If
 

@@ -74,6 +74,9 @@ Public Class frmMessage
             ' creates the thread configProgress2 that runs UpdatePGWait
             configProgress2 = New System.Threading.Thread(AddressOf UpdatePGWait)
 
+            ' Flags left by an earlier send are cleared before either thread starts.
+            Common.clsCommon.g_blNextOnFinal7 = False
+            Common.clsCommon.g_blSendFail7 = False
             timedProgress2.Start()
             configProgress2.Start()
 
@@ -109,11 +112,12 @@ Public Class frmMessage
             If objGlobal1.SendWait7 Then
                 Common.clsCommon.g_blBackOnFinal7 = True
             Else
-                Common.clsCommon.g_blBackOnFinal7 = True
+                Common.clsCommon.g_blBackOnFinal7 = False
             End If
 
-            ' Reached only when SendWait7 returns without throwing; this ends the polling loop.
-            Common.clsCommon.g_blNextOnFinal7 = True
+            ' Set only when SendWait7 succeeded; this ends the polling loop. A failed send
+            ' reaches UpdatePGWait through g_blSendFail7.
+            Common.clsCommon.g_blNextOnFinal7 = Common.clsCommon.g_blBackOnFinal7
         Catch ex As Exception
             ' An exception leaves g_blNextOnFinal7 False, so the failure reaches UpdatePGWait
             ' through g_blSendFail7.
@@ -141,7 +145,7 @@ Public Class frmMessage
                     If Me.pgbTestMessage.Value < 16 Then
                         ' Adds 5 per label change, clamped to Maximum, giving 0, 5, 10, 15, 16.
                         ' The bar is hidden in the designer, so the user sees only the label.
-                        Me.pgbTestMessage.Value = Math.Min(Me.pgbTestMessage.Value + 5, Me.pgbTestMessage.Maximum)
+                        Me.Invoke(New MethodInvoker(Sub() Me.pgbTestMessage.Value = Math.Min(Me.pgbTestMessage.Value + 5, Me.pgbTestMessage.Maximum)))
                     End If
                     'Incrementing the progress bar.
                     SetText(Common.clsCommon.g_strProgressLabel7)
@@ -150,23 +154,24 @@ Public Class frmMessage
 
                 If Common.clsCommon.g_blSendFail7 = True Then
                     'g_blSendFail checks if the send is fail
-                    Me.pgbTestMessage.Value = Me.pgbTestMessage.Maximum
+                    Me.Invoke(New MethodInvoker(Sub() Me.pgbTestMessage.Value = Me.pgbTestMessage.Maximum))
                     'Set value of progress bar to max
                     SetText("Sending Failed")
                     'label updating progress to failed
-                    Me.Close()
+                    Me.Invoke(New MethodInvoker(AddressOf Me.Close))
                     'Close Form
+                    Exit While
                 End If
 
             End While
 
             If Common.clsCommon.g_blNextOnFinal7 = True Then
                 'If next is active the sending has finished
-                Me.pgbTestMessage.Value = Me.pgbTestMessage.Maximum
+                Me.Invoke(New MethodInvoker(Sub() Me.pgbTestMessage.Value = Me.pgbTestMessage.Maximum))
                 'set progress bar to 100%
                 SetText("Sending completed...")
                 'set label for the progress bar
-                Me.Close()
+                Me.Invoke(New MethodInvoker(AddressOf Me.Close))
                 'Close Form
             End If
         Catch ex As Exception

@@ -66,6 +66,9 @@ Public Class frmMsgWaitAfterSend
             ' creates the thread configProgress9 that runs UpdatePGWait
             configProgress9 = New System.Threading.Thread(AddressOf UpdatePGWait)
 
+            ' Flags left by an earlier send are cleared before either thread starts.
+            Common.clsCommon.g_blNextOnFinal9 = False
+            Common.clsCommon.g_blSendFail9 = False
             timedProgress9.Start()
             configProgress9.Start()
 
@@ -98,11 +101,12 @@ Public Class frmMsgWaitAfterSend
             If objGlobal9.SendWait9 Then
                 Common.clsCommon.g_blBackOnFinal9 = True
             Else
-                Common.clsCommon.g_blBackOnFinal9 = True
+                Common.clsCommon.g_blBackOnFinal9 = False
             End If
 
-            ' Reached only when SendWait9 returns without throwing; this ends the polling loop.
-            Common.clsCommon.g_blNextOnFinal9 = True
+            ' Set only when SendWait9 succeeded; this ends the polling loop. A failed send
+            ' reaches UpdatePGWait through g_blSendFail9.
+            Common.clsCommon.g_blNextOnFinal9 = Common.clsCommon.g_blBackOnFinal9
         Catch ex As Exception
             ' An exception leaves g_blNextOnFinal9 False, so the failure reaches UpdatePGWait
             ' through g_blSendFail9.
@@ -128,7 +132,7 @@ Public Class frmMsgWaitAfterSend
                     'g_strProgressLabel shows the user what tests are currently being done
                     If Me.pgbMessage.Value < 16 Then
                         'Incrementing the progress bar.
-                        Me.pgbMessage.Value = Math.Min(Me.pgbMessage.Value + 5, Me.pgbMessage.Maximum)
+                        Me.Invoke(New MethodInvoker(Sub() Me.pgbMessage.Value = Math.Min(Me.pgbMessage.Value + 5, Me.pgbMessage.Maximum)))
                     End If
                     ' Goes through SetText because this runs on the worker thread.
                     SetText(Common.clsCommon.g_strProgressLabel9)
@@ -137,23 +141,24 @@ Public Class frmMsgWaitAfterSend
 
                 If Common.clsCommon.g_blSendFail9 = True Then
                     'g_blSendFail checks if the send is fail
-                    Me.pgbMessage.Value = Me.pgbMessage.Maximum
+                    Me.Invoke(New MethodInvoker(Sub() Me.pgbMessage.Value = Me.pgbMessage.Maximum))
                     'Set value of progress bar to max
                     SetText("Sending Failed")
                     'label updating progress to failed
-                    Me.Close()
+                    Me.Invoke(New MethodInvoker(AddressOf Me.Close))
                     'Close Form
+                    Exit While
                 End If
 
             End While
 
             If Common.clsCommon.g_blNextOnFinal9 = True Then
                 'If next is active the sending has finished
-                Me.pgbMessage.Value = Me.pgbMessage.Maximum
+                Me.Invoke(New MethodInvoker(Sub() Me.pgbMessage.Value = Me.pgbMessage.Maximum))
                 'set progress bar to 100%
                 SetText("Sending completed...")
                 'set label for the progress bar
-                Me.Close()
+                Me.Invoke(New MethodInvoker(AddressOf Me.Close))
                 'Close Form
             End If
 

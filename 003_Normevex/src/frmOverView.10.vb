@@ -20,6 +20,11 @@ Partial Public Class frmOverView
 #End Region
 
 #Region "Global Declarations"
+    ''' <summary>
+    ''' Held while a configuration is read and parsed, so the device watcher's thread and the
+    ''' form's thread never share clsTestRes.g_strResult in the middle of a read.
+    ''' </summary>
+    Private Shared ReadOnly objConfigLock As New Object
 #End Region
 
 #Region " Events "
@@ -80,10 +85,10 @@ Partial Public Class frmOverView
 
                         'retry sending switchready command 
                         blSwitchReadyState = False
-                        ' The form's thread sleeps for 50,000 ms (50 s) and handles no messages
-                        ' meanwhile. This wait applies when the ready command ran but replied with
-                        ' other text. Only one retry follows.
-                        Threading.Thread.Sleep(50000)
+                        ' The form waits 50,000 ms (50 s), still painting but taking no input. This
+                        ' wait applies when the ready command ran but replied with other text. Only
+                        ' one retry follows.
+                        WaitResponding(50000)
                         ' Detection runs again and the COM name is stored again, so the retry uses
                         ' whatever port is found at that moment.
                         strSerialNo = objGlobal.Detect
@@ -120,11 +125,12 @@ Partial Public Class frmOverView
             If Not blSerialNoDevice Then
                 'view configuration 
                 If blSwitchReadyState Then
+                    Dim frm As New Normevex.Test
+
+                    SyncLock objConfigLock
                     'complete form
                     objGlobal.GetConfiguration()
                     'fill screen
-
-                    Dim frm As New Normevex.Test
 
                     If clsTestRes.g_strResult <> String.Empty Then
                         objGlobal.ParseConfiguration(clsTestRes.g_strResult)
@@ -140,6 +146,7 @@ Partial Public Class frmOverView
 
 
                     End If
+                    End SyncLock
 
                     'got to configuration
 
@@ -198,6 +205,20 @@ Partial Public Class frmOverView
         w.Start()
 
     End Sub
+
+    ''' <summary>
+    ''' Waits on the form's thread while the window goes on painting. The form takes no input
+    ''' meanwhile, so no other command starts during the wait.
+    ''' </summary>
+    Private Sub WaitResponding(ByVal intMilliseconds As Integer)
+        Dim dtEnd As Date = Date.Now.AddMilliseconds(intMilliseconds)
+        Me.Enabled = False
+        While Date.Now < dtEnd
+            Application.DoEvents()
+            Threading.Thread.Sleep(100)
+        End While
+        Me.Enabled = True
+    End Sub
     ''' <summary>
     ''' Win32_DeviceChangeEvent fires for any device change, so every event rescans all devices. The
     ''' handler runs on the watcher's thread, not the form's thread.
@@ -210,8 +231,9 @@ Partial Public Class frmOverView
             If cnt = 0 Then
                 cnt = cnt + 1
                 blFlag = False
-                ' This read shares clsTestRes.g_strResult with mnuStart_Click on the form's
-                ' thread.
+                ' This read shares clsTestRes.g_strResult with the form's thread, so it holds
+                ' objConfigLock as the form's reads do.
+                SyncLock objConfigLock
                 objGlobal.GetConfiguration()
                 If clsTestRes.g_strResult <> String.Empty Then
                     objGlobal.ParseConfiguration(clsTestRes.g_strResult)
@@ -219,6 +241,7 @@ Partial Public Class frmOverView
                 Else
                     g_blConfigLoaded = False
                 End If
+                End SyncLock
 
             End If
 
@@ -284,6 +307,8 @@ Partial Public Class frmOverView
                     End If
                 End If
             Next
+            gets.Dispose()
+            s.Dispose()
 
             ' Assigning to the function name sets the value that Exit Function returns.
             GetDevices = blDeviceFound

@@ -161,12 +161,12 @@ Partial Public Class frmOverView
     ''' <summary>
     ''' Returns the text after the last dot, without the dot. For example, "C:\T\a.b.txt" gives
     ''' "txt". The scan stops at position 2, so a dot in the first character is never taken as the
-    ''' separator.
+    ''' separator, and a name without a dot gives an empty extension.
     ''' </summary>
     Public Function getextension(ByVal filename As String) As String
         Dim i As Integer
         Dim myChar As String
-        Dim mydotpos As Integer
+        Dim mydotpos As Integer = Len(filename) + 1
         For i = Len(filename) To 2 Step -1
             myChar = Mid(filename, i, 1)
             If myChar = "." Then
@@ -182,12 +182,12 @@ Partial Public Class frmOverView
     ''' <summary>
     ''' Returns the text after the last backslash, extension included. For example,
     ''' "C:\T\440SR_Int.txt" gives "440SR_Int.txt". Only a backslash counts as a separator; a
-    ''' forward slash stays part of the title.
+    ''' forward slash stays part of the title, and a name without one is returned whole.
     ''' </summary>
     Public Function getfiletitle(ByVal filename As String) As String
         Dim i As Integer
         Dim myChar As String
-        Dim myslashpos As Integer
+        Dim myslashpos As Integer = 1
         For i = Len(filename) To 2 Step -1
             myChar = Mid(filename, i, 1)
             If myChar = "\" Then
@@ -525,7 +525,7 @@ Partial Public Class frmOverView
             bRetValue = True
             Dim dfullscale As Double
             If strFull <> String.Empty Then
-                dfullscale = Convert.ToDouble(strFull)
+                dfullscale = GetValue(strFull)
             End If
             Select Case strMesaurementUnit
                 Case g_strG
@@ -578,7 +578,7 @@ Partial Public Class frmOverView
                 Case Else
                     Dim dlow As Double
                     If txtLowRange.Text <> String.Empty Then
-                        dlow = Convert.ToDouble(txtLowRange.Text)
+                        dlow = GetValue(txtLowRange.Text)
                     End If
                     ' The span rule is the same as for full scale. For example, full 30 with low
                     ' 25 gives a span of 5, so the alarm may carry two decimals.

@@ -16,10 +16,10 @@ Partial Public Class frmOverView
          Dim dblFull As Double
          Dim dblLowRange As Double
          blRet = True
-         ' An empty full scale leaves dblFull at 0, so for the g_strG unit the two-decimal rule
-         ' applies.
+         ' An empty or partial ("-", ".") full scale leaves dblFull at 0, so for the g_strG unit
+         ' the two-decimal rule applies.
          If strFull <> String.Empty Then
-            dblFull = Convert.ToDouble(strFull)
+            dblFull = GetValue(strFull)
          End If
          Select Case strMesaurementUnit
             Case clsConstants.g_strG
@@ -77,7 +77,7 @@ Partial Public Class frmOverView
 
             Case Else
                If txtLowRange.Text <> String.Empty Then
-                  dblLowRange = Convert.ToDouble(txtLowRange.Text)
+                  dblLowRange = GetValue(txtLowRange.Text)
                End If
                ' Example: full 8 and low 2 give a span of 6, so two decimals are allowed. Full 25
                ' and low 5 give a span of 20, so one decimal is allowed.
@@ -277,6 +277,7 @@ Partial Public Class frmOverView
       Catch exp As ApplicationException
          MessageBox.Show(exp.Message, objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
       Catch ex As Exception
+         MessageBox.Show(objGlobal.GetMessage("ERROR_OCCUR"), objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
     End Sub
 

@@ -288,10 +288,10 @@ Partial Public Class frmOverView
                         blSwitchStatus = True
                     Else
                         blSwitchStatus = False
-                        ' One retry after a 50-second wait on the UI thread. The port is detected
-                        ' again and clsTestRes.g_strCOM updated, so the retry uses whatever port
-                        ' Detect reports now.
-                        Threading.Thread.Sleep(50000)
+                        ' One retry after a 50-second wait, in which the window keeps painting but
+                        ' takes no input. The port is detected again and clsTestRes.g_strCOM
+                        ' updated, so the retry uses whatever port Detect reports now.
+                        WaitResponding(50000)
                         strComPort = objGlobal.Detect()
                         clsTestRes.g_strCOM = strComPort
                         If objGlobal.SendCommand_ToCheckReady() Then
@@ -305,7 +305,7 @@ Partial Public Class frmOverView
                 Else
                     blSwitchStatus = False
                     ' The same single retry is used when the ready command itself fails.
-                    Threading.Thread.Sleep(50000)
+                    WaitResponding(50000)
                     strComPort = objGlobal.Detect()
                     clsTestRes.g_strCOM = strComPort
                     If objGlobal.SendCommand_ToCheckReady() Then

@@ -55,9 +55,9 @@ Partial Public Class frmOverView
                     Else
                         blConfigConnect = False
                         ' The device answered but did not report ready. Wait 50 seconds (50000
-                        ' ms), detect the port again, store it again and retry once. The UI thread
-                        ' is held for the whole wait.
-                        System.Threading.Thread.Sleep(50000)
+                        ' ms), detect the port again, store it again and retry once. The window
+                        ' keeps painting but takes no input during the wait.
+                        WaitResponding(50000)
 
                         strPort = objGlobal.Detect()
                         [Global].clsTestRes.g_strCOM = strPort
@@ -73,7 +73,7 @@ Partial Public Class frmOverView
                     blConfigConnect = False
                     ' The ready command itself failed. Wait the same 50 seconds, detect the port
                     ' again and retry once. If the retry also fails, blConfigConnect stays False.
-                    System.Threading.Thread.Sleep(50000)
+                    WaitResponding(50000)
 
                     strPort = objGlobal.Detect()
                     [Global].clsTestRes.g_strCOM = strPort
@@ -92,6 +92,7 @@ Partial Public Class frmOverView
                     ' The configuration view is modal. Activate returns focus to this form once it
                     ' closes.
                     objfrmOverview.ShowDialog()
+                    objfrmOverview.Dispose()
                     Me.Activate()
                 Else
                     ' Only exception number 930 gets a message here. Any other failed ready check
@@ -175,8 +176,11 @@ Partial Public Class frmOverView
                 Common.clsCommon.g_strLogoPath = String.Empty
                 Common.clsCommon.g_strLogoPath = strBuilder.ToString()
                 ' A missing or unreadable logo is caught here so that the wizard screen still
-                ' opens. The path is g_strPath, the platform's separator and g_strLogoName.
+                ' opens. The path is g_strPath, the platform's separator and g_strLogoName. The
+                ' logo an earlier call loaded is released once the new one shows.
+                Dim imgOld As System.Drawing.Image = Me.PictureBox1.Image
                 Me.PictureBox1.Image = System.Drawing.Image.FromFile(Common.clsCommon.g_strLogoPath)
+                If imgOld IsNot Nothing Then imgOld.Dispose()
             Catch c As System.Exception
                 MessageBox.Show("Logo can not be displayed")
             End Try
@@ -450,9 +454,9 @@ Partial Public Class frmOverView
             ' For example, "mm" becomes "mm   ". The padded text also replaces strMesaurementUnit
             ' before FindIntegration uses it.
             If cmbSensorUnit.Text = Common.clsConstants.g_strCustom Then
+                strSubUnit = txtCustomUnit.Text
                 If txtCustomUnit.Text.Length < 5 Then
                     intLen = txtCustomUnit.Text.Length
-                    strSubUnit = txtCustomUnit.Text
                     While intLen < 5
                         strSubUnit = strSubUnit & " "
                         intLen = intLen + 1

@@ -881,17 +881,16 @@ Partial Public Class frmOverView
     Private Sub mnuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuClose.Click
 
         Try
-            ' Flags are reset and Send is disabled before the question is asked, so they stay that
-            ' way even if the user chooses Cancel.
+            ' Flags are reset and Send is disabled only once the user confirms, so Cancel keeps
+            ' the current state.
             ClearErrors()
-
-            blOverViewSelected = False
-            blLoadTemp = False
-            Me.mnuSend.Enabled = False
 
             ' Cancel is the default button, so pressing Enter keeps the current configuration.
             If MessageBox.Show(objGlobal.GetMessage("CANCEL_OPERATION"), objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.OK Then
 
+                blOverViewSelected = False
+                blLoadTemp = False
+                Me.mnuSend.Enabled = False
                 ClearErrors()
                 grpConfiguration.Visible = False
                 grpNone.Visible = True

@@ -242,8 +242,10 @@ Partial Public Class frmOverView
                             Case Else
 
                                 ' Any other sensitivity unit takes its maximum from
-                                ' ValidateFRMax_G instead of the formula.
+                                ' ValidateFRMax_G instead of the formula. The validator leaves it in
+                                ' g_dblMax, which the line after this Select then keeps.
                                 blMaxMes = objGlobal.ValidateFRMax_G(cmbSensorIpType.Text, dblFS, dblMax)
+                                clsCommon.g_dblFullScale_Allowable_In_g = clsCommon.g_dblMax
 
 
                         End Select
@@ -293,6 +295,7 @@ Partial Public Class frmOverView
                             Case Else
 
                                 blMaxMes = objGlobal.ValidateFRMax_G(cmbSensorIpType.Text, dblFS, dblMax)
+                                clsCommon.g_dblFullScale_Allowable_In_g = clsCommon.g_dblMax
 
                         End Select
 
@@ -363,6 +366,7 @@ Partial Public Class frmOverView
 
                             Case Else
                                 blMaxMes = objGlobal.ValidateFRMax_Mss(cmbSensorIpType.Text, dblFS, dblMax)
+                                clsCommon.g_dblFullScale_Allowable_In_mss = clsCommon.g_dblMax
 
                         End Select
 
@@ -405,6 +409,7 @@ Partial Public Class frmOverView
 
                             Case Else
                                 blMaxMes = objGlobal.ValidateFRMax_Mss(cmbSensorIpType.Text, dblFS, dblMax)
+                                clsCommon.g_dblFullScale_Allowable_In_mss = clsCommon.g_dblMax
 
                         End Select
 

@@ -70,6 +70,9 @@ Public Class frmProgress
             Me.pgbConfig.Value = 0
             ' creates the thread configProgress that runs UpdatePG
             configProgress = New System.Threading.Thread(AddressOf UpdatePG)
+            ' Flags left by an earlier send are cleared before either thread starts.
+            Common.clsCommon.g_blNextOnFinal = False
+            Common.clsCommon.g_blSendFail = False
 
             ' Both threads start only after the bar range is set, so UpdatePG always counts from 0
             ' within 0 to 16.
@@ -141,31 +144,32 @@ Public Class frmProgress
                     If Me.pgbConfig.Value < 16 Then
                         ' One unit per label change, capped at 16; a 20th change leaves the bar at
                         ' 16.
-                        Me.pgbConfig.Value = Me.pgbConfig.Value + 1
+                        Me.Invoke(New MethodInvoker(Sub() Me.pgbConfig.Value = Me.pgbConfig.Value + 1))
                         'Incrementing the progress bar.
                     End If
-                    lblStrPg.Text = Common.clsCommon.g_strProgressLabel
+                    Me.Invoke(New MethodInvoker(Sub() lblStrPg.Text = Common.clsCommon.g_strProgressLabel))
                 End If
 
                 If Common.clsCommon.g_blSendFail = True Then
                     'g_blSendFail checks if the send is fail
-                    Me.pgbConfig.Value = Me.pgbConfig.Maximum
+                    Me.Invoke(New MethodInvoker(Sub() Me.pgbConfig.Value = Me.pgbConfig.Maximum))
                     'Set value of progress bar to max
-                    lblStrPg.Text = "Sending Failed"
+                    Me.Invoke(New MethodInvoker(Sub() lblStrPg.Text = "Sending Failed"))
                     'label updating progress to failed
-                    Me.Close()
+                    Me.Invoke(New MethodInvoker(AddressOf Me.Close))
                     'Close Form
+                    Exit While
                 End If
 
             End While
 
             If Common.clsCommon.g_blNextOnFinal = True Then
                 'If next is active the sending has finished
-                Me.pgbConfig.Value = Me.pgbConfig.Maximum
+                Me.Invoke(New MethodInvoker(Sub() Me.pgbConfig.Value = Me.pgbConfig.Maximum))
                 'set progress bar to 100%
-                lblStrPg.Text = "Sending completed..."
+                Me.Invoke(New MethodInvoker(Sub() lblStrPg.Text = "Sending completed..."))
                 'set label for the progress bar
-                Me.Close()
+                Me.Invoke(New MethodInvoker(AddressOf Me.Close))
                 'Close Form
             End If
 

@@ -163,7 +163,7 @@ Public Class frmSensitivity
 
 			End If
 			strSelUnit = cmbSensUnit.Text
-			lblSensUnit.Text = "mV/" & strSelUnit
+			If clsCommon.g_strSensorIpType <> clsConstants.g_strTrans Then lblSensUnit.Text = "mV/" & strSelUnit
 
 		Catch ex As Exception
 			MessageBox.Show(ex.Message, objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -192,8 +192,6 @@ Public Class frmSensitivity
 							If objGlobal.ValidateSensitivity(strUnit, dblSens, clsCommon.g_strSensorIpType) = False Then
 								ErrorProvider1.SetError(txtSensitivity, objGlobal.GetMessage("INCORRECT_VALUE"))
 								intErr = 1
-							Else
-								intErr = 0
 							End If
 						End If
 					Else
@@ -467,11 +465,13 @@ Public Class frmSensitivity
 		Try
 			' Full scale, alarm, shutdown and lower levels depend on the sensitivity, so they are
 			' zeroed for the later steps to set again. Validating runs whenever focus leaves the
-			' box, even with unchanged text.
-			clsCommon.g_dblFullScale = 0
-			clsCommon.g_dblAlarmLvl = 0
-			clsCommon.g_dblShutLvl = 0
-			clsCommon.g_dblLower = 0
+			' box, so they are kept while the text still holds the stored sensitivity.
+			If txtSensitivity.Text <> clsCommon.g_dblSensitivity.ToString Then
+				clsCommon.g_dblFullScale = 0
+				clsCommon.g_dblAlarmLvl = 0
+				clsCommon.g_dblShutLvl = 0
+				clsCommon.g_dblLower = 0
+			End If
 		Catch ex As Exception
 			MessageBox.Show(ex.Message, objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try

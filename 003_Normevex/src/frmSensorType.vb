@@ -134,6 +134,7 @@ Partial Public Class frmSensorType
             If cmbSensorInp.Text = clsConstants.g_strMCVelocity Then
                 If Not rdbHundred.Checked And Not rdbTen.Checked Then
                     ErrorProvider1.SetError(Me.rdbHundred, "Select load resistence")
+                    result = False
                 End If
             End If
             Return result

@@ -62,6 +62,10 @@ Public Class frmTestResult
             setGridStyle()
 
         Catch ex As Exception
+            ' As on a failed tick, the error is shown and the dialog ends.
+            MessageBox.Show(ex.Message, objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Timer1.Stop()
+            Me.Close()
         End Try
     End Sub
 
@@ -103,6 +107,10 @@ Public Class frmTestResult
             Throw ex
         End Try
 
+    End Sub
+
+    Private Sub frmTestResult_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click

@@ -172,8 +172,8 @@ Public Class frmUnit
                     ' A leading "/" is rejected while KeyPress accepts "/" elsewhere. For example,
                     ' "m/s" passes and "/s" is refused.
                     If txtCustomUnit.Text(0) = "/" Then
-                        ErrorProvider1.SetError(txtCustomUnit, "Invalid custom unit")
                         txtCustomUnit.Clear()
+                        ErrorProvider1.SetError(txtCustomUnit, "Invalid custom unit")
                         txtCustomUnit.Focus()
                         ' A nonzero iIndex skips ValidateVal, saving and navigation, so the user
                         ' stays on this step.

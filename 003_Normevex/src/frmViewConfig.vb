@@ -115,7 +115,9 @@ Partial Public Class frmViewConfig
 
         ' Get size of total form
         Dim s As Size = Me.Size
-        ' The bitmap is sized to the whole form, borders included, not just the client area.
+        ' The bitmap is sized to the whole form, borders included, not just the client area. The
+        ' image of an earlier print is released first.
+        If formImage IsNot Nothing Then formImage.Dispose()
         formImage = New Bitmap(s.Width, s.Height, g)
         Dim fg As Graphics = Graphics.FromImage(formImage)
 
@@ -143,6 +145,8 @@ Partial Public Class frmViewConfig
         ' Both device contexts must be released before either Graphics object is drawn on again.
         g.ReleaseHdc(dc1)
         fg.ReleaseHdc(dc2)
+        g.Dispose()
+        fg.Dispose()
     End Sub
     Private Sub FillObjectData()
         Try
@@ -259,13 +263,14 @@ Partial Public Class frmViewConfig
             btnPrint.Visible = True
             btnClose.Visible = True
 
-            ' The form always closes after printing, and also closes quietly on any error.
+            ' The form always closes after printing, and also on any error once it is shown.
             Me.Close()
 
             Me.Cursor = Cursors.Arrow
 
         Catch ex As Exception
             Me.Cursor = Cursors.Arrow
+            MessageBox.Show(ex.Message, objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
         End Try
     End Sub

@@ -82,6 +82,18 @@ Public Class ConfigTests
         Assert.Equal("100", Field("txtSensitivity"))
         Assert.Equal("7", Field("txtTripTimeDelay"))
         Assert.Equal("Fan end", Field("txtNote2"))
+
+        ' A custom unit of five characters is saved as it is.
+        File.WriteAllText(strFile, File.ReadAllText(Path.Combine(strDefaults, "440DR_420.txt")).Replace("Unit: in/s", "Unit: bar/s").Replace("Custom: False", "Custom: True"))
+        gui.Click("mnuLoadtemp")
+        gui.ChooseFile(strFile, "Open")
+        Gui.WaitFor(Function() gui.Editing() AndAlso Field("txtCustomUnit") = "bar/s")
+        File.Delete(strFile)
+        gui.Click("btnApply")
+        gui.Click("mnuSaveTemp")
+        gui.ChooseFile(strFile, "Save")
+        Assert.Equal("Template Saved Successfully", gui.Answer("OK"))
+        Assert.Contains("Measurement Unit: bar/s" & Environment.NewLine, File.ReadAllText(strFile))
         File.Delete(strFile)
     End Sub
 

@@ -27,9 +27,10 @@ Public Class DeviceTests
         gui.Click("mnuCurrConfig")
         Dim frm As frmViewConfig = gui.Window(Of frmViewConfig)()
         gui.Click(frm, "btnPrint")
-        ' Mono's print dialog; with no printer here, printing fails and the window closes.
+        ' Mono's print dialog; with no printer here, printing fails, says so and the window closes.
         Dim dialog As Form = Gui.WaitFor(Function() Gui.Forms().FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible))
         dialog.BeginInvoke(New MethodInvoker(Sub() dialog.AcceptButton.PerformClick()))
+        Assert.NotEmpty(gui.Answer("OK"))
         Gui.WaitFor(Function() Not gui.Ui(Function() frm.Visible))
         GC.Collect()
         GC.WaitForPendingFinalizers()

@@ -27,14 +27,15 @@ namespace System.Management
         public object this[string propertyName] => properties[propertyName];
     }
 
-    public class ManagementObjectCollection : IEnumerable
+    public class ManagementObjectCollection : IEnumerable, IDisposable
     {
         readonly List<ManagementObject> objects;
         internal ManagementObjectCollection(List<ManagementObject> objects) { this.objects = objects; }
         public IEnumerator GetEnumerator() => objects.GetEnumerator();
+        public void Dispose() { }
     }
 
-    public class ManagementObjectSearcher
+    public class ManagementObjectSearcher : IDisposable
     {
         readonly string query;
         public ManagementObjectSearcher(string queryString) { query = queryString; }
@@ -46,6 +47,8 @@ namespace System.Management
             return new ManagementObjectCollection(PortsFolder.Names()
                 .Select(n => new ManagementObject(new Dictionary<string, object> { ["Name"] = n })).ToList());
         }
+
+        public void Dispose() { }
     }
 
     public class WqlEventQuery
