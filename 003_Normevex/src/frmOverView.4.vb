@@ -480,11 +480,13 @@ Partial Public Class frmOverView
         If (boolRes) Then
 
           If Not clsCommon.g_blConfigLoaded Then
+            SyncLock objConfigLock
             objGlobal.GetConfiguration()
 
             If clsTestRes.g_strResult <> String.Empty Then
               objGlobal.ParseConfiguration(clsTestRes.g_strResult)
             End If
+            End SyncLock
 
           End If
 
