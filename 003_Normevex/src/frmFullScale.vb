@@ -1792,8 +1792,8 @@ Public Class frmFullScale
                 Case Else
                     Dim dblLowerValue As Double
 
-                    If txtLowRange.Text <> String.Empty And txtLowRange.Text <> "-" And txtLowRange.Text <> "." Then
-                        dblLowerValue = Convert.ToDouble(txtLowRange.Text)
+                    If txtLowRange.Text <> String.Empty Then
+                        dblLowerValue = GetValue(txtLowRange.Text)
                     End If
 
                     If (dblFullScaleValue - dblLowerValue) < 10 Then
@@ -1956,8 +1956,8 @@ Public Class frmFullScale
                 Case Else
                     Dim dblLowerValue As Double
 
-                    If txtLowRange.Text <> String.Empty And txtLowRange.Text <> "-" And txtLowRange.Text <> "." Then
-                        dblLowerValue = Convert.ToDouble(txtLowRange.Text)
+                    If txtLowRange.Text <> String.Empty Then
+                        dblLowerValue = GetValue(txtLowRange.Text)
                     End If
 
                     ' Other units decide by the span above the lower range. Lower 2 and full scale
@@ -2093,8 +2093,8 @@ Public Class frmFullScale
                     End If
                 Case Else
 
-                    If txtLowRange.Text <> String.Empty And txtLowRange.Text <> "-" And txtLowRange.Text <> "." Then
-                        dblLowerValue = Convert.ToDouble(txtLowRange.Text)
+                    If txtLowRange.Text <> String.Empty Then
+                        dblLowerValue = GetValue(txtLowRange.Text)
                     End If
 
                     If (dblFullScaleValue - dblLowerValue) < 10 Then
@@ -2225,8 +2225,8 @@ Public Class frmFullScale
 
                     End If
                 Case Else
-                    If txtLowRange.Text <> String.Empty And txtLowRange.Text <> "-" And txtLowRange.Text <> "." Then
-                        dblLowerValue = Convert.ToDouble(txtLowRange.Text)
+                    If txtLowRange.Text <> String.Empty Then
+                        dblLowerValue = GetValue(txtLowRange.Text)
                     End If
 
                     If (dblFullScaleValue - dblLowerValue) < 10 Then

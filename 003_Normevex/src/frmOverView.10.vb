@@ -219,6 +219,7 @@ Partial Public Class frmOverView
         End While
         Me.Enabled = True
     End Sub
+
     ''' <summary>
     ''' Win32_DeviceChangeEvent fires for any device change, so every event rescans all devices. The
     ''' handler runs on the watcher's thread, not the form's thread.

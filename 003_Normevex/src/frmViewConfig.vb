@@ -263,7 +263,7 @@ Partial Public Class frmViewConfig
             btnPrint.Visible = True
             btnClose.Visible = True
 
-            ' The form always closes after printing, and also on any error once it is shown.
+            ' The form always closes after printing, and also on any error, after showing it.
             Me.Close()
 
             Me.Cursor = Cursors.Arrow
