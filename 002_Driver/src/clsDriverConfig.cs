@@ -9,21 +9,16 @@ namespace Driver
         {
         }
 
-        System.IO.StreamWriter oWriter;
-
         public void SendCommand(string s)
         {
             try
             {
-                int iLen;
                 string p1 = string.Empty;
                 string p2 = string.Empty;
 
                 // The ETX control character (0x03) ends every command, so it counts toward the
                 // length used for chunking.
                 s = s + "\x03";
-
-                iLen = s.Length;
 
                 // Commands over 15 characters go out as two writes with 200 ms between them. A
                 // 20-character command, terminator included, goes as 15 then 5. Everything past 15
@@ -45,7 +40,7 @@ namespace Driver
                 // Each command is followed by a 300 ms pause before the caller can send again.
                 Sleep (300);
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 // Any send error becomes an ApplicationException carrying "SEND_FAIL".
                 throw new System.ApplicationException("SEND_FAIL");
@@ -66,26 +61,21 @@ namespace Driver
                     {
                         if (clsTestRes.g_blBigResponse_First == false)
                         {
-                            clsTestRes.g_strResult = string.Empty;
                             clsTestRes.g_strResult = s;
                             clsTestRes.g_blBigResponse_First = true;
                         }
                         else
                         {
-                            clsTestRes.g_strResult_2 = string.Empty;
                             clsTestRes.g_strResult_2 = s;
                             clsTestRes.g_blBigResponse_First = false;
                         }
                     }
                     else
                     {
-                        clsTestRes.g_strResult = string.Empty;
                         clsTestRes.g_strResult = s;
                     }
 
                 }
-
-                clsTestRes.g_strResult = clsTestRes.g_strResult;
             }
             catch (Exception ex)
             {

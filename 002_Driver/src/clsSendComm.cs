@@ -14,18 +14,18 @@ namespace Driver
     /// </summary>
     public class clsSendComm
     {
-        private clsDriverConfig obj;
+        private clsDriverConfig objDriverConfig;
 
         public clsSendComm()
         {
-            obj = new clsDriverConfig();
+            objDriverConfig = new clsDriverConfig();
         }
 
         public void SendComm(string strComm)
         {
             try
             {
-                obj.SendCommand(strComm);
+                objDriverConfig.SendCommand(strComm);
             }
             catch (Exception ex)
             {
@@ -37,7 +37,7 @@ namespace Driver
         {
             try
             {
-                obj.Close();
+                objDriverConfig.Close();
             }
             catch (Exception ex)
             {
@@ -52,7 +52,7 @@ namespace Driver
             try
             {
                 // Open failures, including exceptions, are reported as false rather than thrown.
-                if (obj.Open())
+                if (objDriverConfig.Open())
                 {
                     functionReturnValue = true;
                 }
@@ -61,7 +61,7 @@ namespace Driver
                     functionReturnValue = false;
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 functionReturnValue = false;
             }
@@ -77,7 +77,7 @@ namespace Driver
             {
                 // Only PortStatus.available counts as usable. Any other status, or an exception,
                 // returns false.
-                if (obj.IsPortAvailable(clsTestRes.g_strCOM) == PortStatus.available)
+                if (objDriverConfig.IsPortAvailable(clsTestRes.g_strCOM) == PortStatus.available)
                 {
                     functionReturnValue = true;
                 }
@@ -86,7 +86,7 @@ namespace Driver
                     functionReturnValue = false;
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 functionReturnValue = false;
             }
@@ -113,7 +113,7 @@ namespace Driver
             {
                 objRS232.Write(Encoding.ASCII.GetBytes(strComm));
             }
-            catch (Exception e)
+            catch (Exception)
             {
             }
         }
@@ -124,7 +124,7 @@ namespace Driver
             {
                 objRS232.Close();
             }
-            catch (Exception e)
+            catch (Exception)
             {
             }
         }
@@ -144,7 +144,7 @@ namespace Driver
                     functionReturnValue = false;
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 functionReturnValue = false;
             }
@@ -161,8 +161,8 @@ namespace Driver
                 // g_strCOM is expected in the form "COM3". The text after the first three
                 // characters gives the port number. The line is fixed at 115200 baud, 8 data bits,
                 // no parity, 1 stop bit, with a 4096-byte buffer.
-                int v_COM = Conversions.ToInteger(clsTestRes.g_strCOM.Substring(3));
-                objRS232.Open(v_COM, 115200, 8, Rs232.DataParity.Parity_None, Rs232.DataStopBit.StopBit_1, 4096);
+                int iPort = Conversions.ToInteger(clsTestRes.g_strCOM.Substring(3));
+                objRS232.Open(iPort, 115200, 8, Rs232.DataParity.Parity_None, Rs232.DataStopBit.StopBit_1, 4096);
 
                 if (objRS232.IsOpen)
                 {
@@ -173,7 +173,7 @@ namespace Driver
                     functionReturnValue = false;
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
                 functionReturnValue = false;
             }
@@ -197,22 +197,21 @@ namespace Driver
                         clsTestRes.g_strResult += s;
                 }
             }
-            catch (Exception ex)
+            catch (Exception)
             {
             }
         }
 
-        public bool ParseResult(int Str_Return_Blank)
+        public bool ParseResult(int iReturnBlank)
         {
             int idx;
             int bufferPtr;
-            string p_1;
-            string p_2;
+            string strReply;
             char[] response = new char[7];
 
             bufferPtr = 0;
 
-            p_1 = string.Empty;
+            strReply = string.Empty;
             idx = 0;
 
             do
@@ -221,23 +220,23 @@ namespace Driver
                 ++idx;
             } while (idx <= 5);
 
-            p_1 = clsTestRes.g_strResult;
+            strReply = clsTestRes.g_strResult;
 
-            if (p_1 != "")
+            if (strReply != "")
             {
                 // InStr returns the 1-based position of '<', and GetChar is also 1-based, so
                 // response[0] is '<' and response[1] and response[2] are the two status
                 // characters. For "ABC<00>", bufferPtr is 4 and both are '0'. A reply without
                 // '<', or without three characters after it, fails.
-                bufferPtr = Strings.InStr(1, p_1, "<", CompareMethod.Binary);
-                if (bufferPtr == 0 || bufferPtr + 3 > p_1.Length)
+                bufferPtr = Strings.InStr(1, strReply, "<", CompareMethod.Binary);
+                if (bufferPtr == 0 || bufferPtr + 3 > strReply.Length)
                 {
                     return false;
                 }
-                response[0] = Strings.GetChar(p_1, bufferPtr);
-                response[1] = Strings.GetChar(p_1, bufferPtr + 1);
-                response[2] = Strings.GetChar(p_1, bufferPtr + 2);
-                response[3] = Strings.GetChar(p_1, bufferPtr + 3);
+                response[0] = Strings.GetChar(strReply, bufferPtr);
+                response[1] = Strings.GetChar(strReply, bufferPtr + 1);
+                response[2] = Strings.GetChar(strReply, bufferPtr + 2);
+                response[3] = Strings.GetChar(strReply, bufferPtr + 3);
 
                 // The reply counts as success only when both status characters are '0'.
                 if (Strings.StrComp(Conversions.ToString(response[1]), "0", CompareMethod.Binary) != 0 ||
@@ -248,16 +247,15 @@ namespace Driver
                 else // BECAUSE OF <80> STATUS THAT indicates NO CARD, CODE TOOK AWAY 00
                 {
                     // The "<00>" markers are removed so the caller keeps only the payload.
-                    p_2 = Strings.Replace(clsTestRes.g_strResult, "<00>", "");
-                    clsTestRes.g_strResult = p_2;
+                    clsTestRes.g_strResult = Strings.Replace(clsTestRes.g_strResult, "<00>", "");
                     return true;
                 }
             }
             else
             {
-                // An empty reply fails when Str_Return_Blank is 1. Any other value treats it as
+                // An empty reply fails when iReturnBlank is 1. Any other value treats it as
                 // success.
-                if (Str_Return_Blank == 1)
+                if (iReturnBlank == 1)
                 {
                     return false;
                 }
