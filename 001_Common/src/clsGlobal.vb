@@ -38,7 +38,7 @@ Public Class clsGlobal
     ''' the same file.
     ''' </summary>
     Sub New()
-        FillSensorInputTypeForComparision()
+        FillSensorInputTypeForComparison()
 
         Dim strFileName As String = String.Empty
         Dim log As Date = DateTime.Now
@@ -49,7 +49,7 @@ Public Class clsGlobal
     End Sub
 
 
-    Public objStreameWriter As StreamWriter
+    Public objStreamWriter As StreamWriter
     Public FILENAME As String
 
     ''' <summary>
@@ -59,11 +59,11 @@ Public Class clsGlobal
     Public Sub WriteLogFile(ByVal strMsg As String)
         'Create a new text file.
 
-        objStreameWriter = File.AppendText(FILENAME)
+        objStreamWriter = File.AppendText(FILENAME)
 
-        objStreameWriter.WriteLine(strMsg)
+        objStreamWriter.WriteLine(strMsg)
 
-        objStreameWriter.Close()
+        objStreamWriter.Close()
     End Sub
 
     Public Sub FillSensorInputType()
@@ -1864,11 +1864,10 @@ Public Class clsGlobal
     Public Function Detect() As String
         Try
             Dim strPort As String
-            Dim iCnt4, iCnt3 As Integer
-            iCnt4 = 0
+            Dim iPos As Integer
+            iPos = 0
 
-            Dim strIn As String = String.Empty
-            Dim strTwo, strActual As String
+            Dim strPart As String
             strPort = String.Empty
 
 
@@ -1876,23 +1875,23 @@ Public Class clsGlobal
             Dim m_objectCollection As ManagementObjectCollection
             Dim m_objectSearcher As ManagementObjectSearcher
 
-            Dim Text As String
+            Dim strName As String
 
             m_objectSearcher = New ManagementObjectSearcher("Select * from Win32_PnPEntity ")
             m_objectCollection = m_objectSearcher.Get()
 
             For Each m_object In m_objectCollection
-                Text = Convert.ToString(m_object("Name"))
-                iCnt4 = InStr(1, Text, "(")
-                If iCnt4 <> 0 Then
-                    ' Length iCnt4 - 2 drops the "(" and the space before it. For example, with "X
+                strName = Convert.ToString(m_object("Name"))
+                iPos = InStr(1, strName, "(")
+                If iPos <> 0 Then
+                    ' Length iPos - 2 drops the "(" and the space before it. For example, with "X
                     ' (COM3)", InStr returns 3, the name is "X" and the port is "COM3".
-                    strTwo = Text.Substring(0, iCnt4 - 2)
+                    strPart = strName.Substring(0, iPos - 2)
 
-                    If strTwo = "NORMEVEX PRO440/PRO6000 Vibration Switch" Or strTwo = "TUSB3410 UART EVM" Then
-                        strTwo = Text.Substring(iCnt4)
-                        iCnt4 = InStr(1, strTwo, ")")
-                        strPort = strTwo.Substring(0, iCnt4 - 1)
+                    If strPart = "NORMEVEX PRO440/PRO6000 Vibration Switch" Or strPart = "TUSB3410 UART EVM" Then
+                        strPart = strName.Substring(iPos)
+                        iPos = InStr(1, strPart, ")")
+                        strPort = strPart.Substring(0, iPos - 1)
                     End If
                 End If
             Next
@@ -2038,7 +2037,7 @@ Public Class clsGlobal
                         clsCommon.g_intLoadResist = Convert.ToInt32(strFind)
                     Catch ex As Exception
                         clsCommon.g_intLoadResist = 0
-                        clsCommon.g_strLoadResi = CStr(0)
+                        clsCommon.g_strLoadResi = "0"
                     End Try
                 Case 5
                     clsCommon.g_dblLower = Convert.ToDouble(strDigit)
@@ -2193,7 +2192,7 @@ Public Class clsGlobal
 
     End Sub
 
-    Public Sub FillSensorInputTypeForComparision()
+    Public Sub FillSensorInputTypeForComparison()
         arrSensorsForCompare = New ArrayList
         arrSensorsForCompare.Add(clsConstants.g_strInternalAcc)
         arrSensorsForCompare.Add(clsConstants.g_strCCAcc)
@@ -2382,10 +2381,9 @@ Public Class clsGlobal
         Dim iSent, iLen As Integer
         Dim iCount As Integer = 0
         Dim blParsed As Boolean = False
-        Dim strThirdChar, strTwo, strPara As String
-        strThirdChar = String.Empty
-        strTwo = String.Empty
-        strPara = String.Empty
+        Dim strSecondPart, strFirstPart As String
+        strSecondPart = String.Empty
+        strFirstPart = String.Empty
         iSent = 0
         iLen = 0
 
@@ -2422,12 +2420,12 @@ Public Class clsGlobal
                 ' "$01|001|03|105" has 14 characters: "$01|001|03|10" goes first, then "5" with
                 ' the terminator.
                 If iLen > 13 Then
-                    strTwo = strCommand.Substring(0, 13)
-                    objDriver.SendComm(strTwo)
+                    strFirstPart = strCommand.Substring(0, 13)
+                    objDriver.SendComm(strFirstPart)
                     Threading.Thread.Sleep(200)
 
-                    strThirdChar = strCommand.Substring(13)
-                    objDriver.SendComm(strThirdChar & Chr(3) & Chr(13))
+                    strSecondPart = strCommand.Substring(13)
+                    objDriver.SendComm(strSecondPart & Chr(3) & Chr(13))
                 Else
                     objDriver.SendComm(strCommand & Chr(3) & Chr(13))
                 End If
