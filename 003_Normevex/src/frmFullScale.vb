@@ -34,7 +34,7 @@ Public Class frmFullScale
     ''' only after one of them has returned False.
     ''' </summary>
     Dim strDIGIT As String
-    Dim strMesaurementUnit As String
+    Dim strMeasurementUnit As String
 
 #End Region
 
@@ -87,7 +87,7 @@ Public Class frmFullScale
             ' g_dblMax it recomputes. dblFS is still 0 here, because the full-scale text is only
             ' loaded later by LoadData.
             Call FindMinMax()
-            strMesaurementUnit = Common.clsCommon.g_strMeasurementUnit
+            strMeasurementUnit = Common.clsCommon.g_strMeasurementUnit
 
             ' Custom mode shows the lower-range controls with the custom captions. Otherwise
             ' Label4 shows the limits and the lower range stays hidden and empty, which every
@@ -782,7 +782,7 @@ Public Class frmFullScale
                     ' boxes, because their KeyPress handlers reject '.', so the defaults are
                     ' rounded. Math.Round rounds halves to even: full scale 13 gives 6.5, which
                     ' becomes 6, and 9.1, which becomes 9.
-                    If Common.clsCommon.g_strSensorIpType = Common.clsConstants.g_strTrans AndAlso strMesaurementUnit = Common.clsConstants.g_strImps Then
+                    If Common.clsCommon.g_strSensorIpType = Common.clsConstants.g_strTrans AndAlso strMeasurementUnit = Common.clsConstants.g_strImps Then
 
                         dblTrip = Math.Round(dblTrip)
                         txtTripLevels.Text = Format(dblTrip, "")
@@ -852,7 +852,7 @@ Public Class frmFullScale
             txtTripLevels.Focus()
 
             If Not blFlag Then
-                If Common.clsCommon.g_strSensorIpType = Common.clsConstants.g_strTrans And strMesaurementUnit = Common.clsConstants.g_strImps Then
+                If Common.clsCommon.g_strSensorIpType = Common.clsConstants.g_strTrans And strMeasurementUnit = Common.clsConstants.g_strImps Then
 
                     ' "!" to "/" covers punctuation including '-' and '.'. ":" to "~" covers
                     ' letters and the remaining symbols. In this mode only digits, Enter and
@@ -898,7 +898,7 @@ Public Class frmFullScale
             txtShutDown.Focus()
 
             If Not blFlag Then
-                If Common.clsCommon.g_strSensorIpType = Common.clsConstants.g_strTrans And strMesaurementUnit = Common.clsConstants.g_strImps Then
+                If Common.clsCommon.g_strSensorIpType = Common.clsConstants.g_strTrans And strMeasurementUnit = Common.clsConstants.g_strImps Then
 
                     ' Same whole-number rule as the alarm box: '-', '.', letters and symbols are
                     ' rejected and the box is cleared.
@@ -1660,7 +1660,7 @@ Public Class frmFullScale
                 dblFullScaleValue = Convert.ToDouble(strFull)
             End If
 
-            Select Case strMesaurementUnit
+            Select Case strMeasurementUnit
                 Case Common.clsConstants.g_strG
 
 
@@ -1862,7 +1862,7 @@ Public Class frmFullScale
                 dblFullScaleValue = Convert.ToDouble(strFull)
             End If
 
-            Select Case strMesaurementUnit
+            Select Case strMeasurementUnit
                 Case Common.clsConstants.g_strG
 
 
@@ -2014,7 +2014,7 @@ Public Class frmFullScale
                 dblFullScaleValue = Convert.ToDouble(strFull)
             End If
 
-            Select Case strMesaurementUnit
+            Select Case strMeasurementUnit
                 Case Common.clsConstants.g_strG
 
 
@@ -2148,7 +2148,7 @@ Public Class frmFullScale
                 dblFullScaleValue = Convert.ToDouble(strFull)
             End If
 
-            Select Case strMesaurementUnit
+            Select Case strMeasurementUnit
                 Case Common.clsConstants.g_strG
 
 

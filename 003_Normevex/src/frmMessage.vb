@@ -23,24 +23,24 @@ Public Class frmMessage
     '/////////////////////////////////////////////////////////////////////////
     '///Variables used in our functions
     '///variables are:
-    '\objGlobal1
-    '\configProgress2
-    '\timedProgress2
+    '\objGlobal
+    '\configProgress
+    '\timedProgress
     '//////////////////////////////////////////////////////////////////////////
     ''' <summary>
     ''' Variables used in our functions to declare the variables
     ''' </summary>
     ''' <remarks>
     ''' </remarks>
-    Private timedProgress2 As System.Threading.Thread
+    Private timedProgress As System.Threading.Thread
     ''' <summary>
     ''' Runs UpdatePGWait, which polls the shared "7" flags and the progress label.
     ''' </summary>
-    Private configProgress2 As System.Threading.Thread
+    Private configProgress As System.Threading.Thread
     ''' <summary>
     ''' Created in Load and replaced again at the start of SendWait.
     ''' </summary>
-    Private objGlobal1 As Common.clsGlobal
+    Private objGlobal As Common.clsGlobal
 
 
 #Region "Delegates"
@@ -59,11 +59,11 @@ Public Class frmMessage
     ''' </remarks>
     Private Sub frmMessage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            objGlobal1 = New Common.clsGlobal
+            objGlobal = New Common.clsGlobal
 
             ' SendWait runs on its own thread so Load can return and the dialog can paint during
             ' the send.
-            timedProgress2 = New System.Threading.Thread(AddressOf SendWait)
+            timedProgress = New System.Threading.Thread(AddressOf SendWait)
             'configures the progress of the progress bar to max
 
             pgbTestMessage.Maximum = 16
@@ -71,21 +71,21 @@ Public Class frmMessage
             pgbTestMessage.Minimum = 0
             'sets the progress bar value to be 0
             pgbTestMessage.Value = 0
-            ' creates the thread configProgress2 that runs UpdatePGWait
-            configProgress2 = New System.Threading.Thread(AddressOf UpdatePGWait)
+            ' creates the thread configProgress that runs UpdatePGWait
+            configProgress = New System.Threading.Thread(AddressOf UpdatePGWait)
 
             ' Flags left by an earlier send are cleared before either thread starts.
             Common.clsCommon.g_blNextOnFinal7 = False
             Common.clsCommon.g_blSendFail7 = False
-            timedProgress2.Start()
-            configProgress2.Start()
+            timedProgress.Start()
+            configProgress.Start()
 
         Catch ex As Exception
             ' Only an exception whose message is exactly "SEND COMPLETED" closes the form; any
             ' other exception is swallowed.
             If ex.Message = "SEND COMPLETED" Then
                 ' if the thread configProgress is active and has not completed running in the background this method will abort it.
-                configProgress2.Abort()
+                configProgress.Abort()
                 Me.Close()
 
             End If
@@ -104,12 +104,12 @@ Public Class frmMessage
 
         Try
             ' SendWait7 is called on this new instance, not on the one created in Load.
-            objGlobal1 = New Common.clsGlobal
+            objGlobal = New Common.clsGlobal
 
             ' Cleared before the send so UpdatePGWait polls until this thread sets it True.
             Common.clsCommon.g_blNextOnFinal7 = False
 
-            If objGlobal1.SendWait7 Then
+            If objGlobal.SendWait7 Then
                 Common.clsCommon.g_blBackOnFinal7 = True
             Else
                 Common.clsCommon.g_blBackOnFinal7 = False

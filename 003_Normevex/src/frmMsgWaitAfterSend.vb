@@ -14,9 +14,9 @@ Public Class frmMsgWaitAfterSend
     '/////////////////////////////////////////////////////////////////////////
     '///Variables used in our functions
     '///variables are:
-    '\objGlobal9
-    '\configProgress9
-    '\timedProgress9
+    '\objGlobal
+    '\configProgress
+    '\timedProgress
     '//////////////////////////////////////////////////////////////////////////
 
     ''' <summary>
@@ -24,15 +24,15 @@ Public Class frmMsgWaitAfterSend
     ''' </summary>
     ''' <remarks>
     ''' </remarks>
-    Private timedProgress9 As System.Threading.Thread
+    Private timedProgress As System.Threading.Thread
     ''' <summary>
     ''' Runs UpdatePGWait, which polls the shared "9" flags and the progress label.
     ''' </summary>
-    Private configProgress9 As System.Threading.Thread
+    Private configProgress As System.Threading.Thread
     ''' <summary>
     ''' Created in Load and replaced again at the start of SendWait.
     ''' </summary>
-    Private objGlobal9 As Common.clsGlobal
+    Private objGlobal As Common.clsGlobal
 
 #Region "Delegates"
     ''' <summary>  This is a delegate for the binding the thread to this form </summary>
@@ -49,13 +49,13 @@ Public Class frmMsgWaitAfterSend
     ''' </remarks>
     Private Sub frmMsgWaitAfterSend_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            objGlobal9 = New Common.clsGlobal
+            objGlobal = New Common.clsGlobal
             ' The wait cursor is set here and stays until the form closes.
             Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
             ' SendWait runs on its own thread so Load can return and the dialog can paint during
             ' the send.
-            timedProgress9 = New System.Threading.Thread(AddressOf SendWait)
+            timedProgress = New System.Threading.Thread(AddressOf SendWait)
             'configures the progress of the progress bar to max
 
             pgbMessage.Maximum = 16
@@ -63,21 +63,21 @@ Public Class frmMsgWaitAfterSend
             pgbMessage.Minimum = 0
             'sets the progress bar value to be 0
             pgbMessage.Value = 0
-            ' creates the thread configProgress9 that runs UpdatePGWait
-            configProgress9 = New System.Threading.Thread(AddressOf UpdatePGWait)
+            ' creates the thread configProgress that runs UpdatePGWait
+            configProgress = New System.Threading.Thread(AddressOf UpdatePGWait)
 
             ' Flags left by an earlier send are cleared before either thread starts.
             Common.clsCommon.g_blNextOnFinal9 = False
             Common.clsCommon.g_blSendFail9 = False
-            timedProgress9.Start()
-            configProgress9.Start()
+            timedProgress.Start()
+            configProgress.Start()
 
         Catch ex As Exception
             ' Only an exception whose message is exactly "SEND COMPLETED" closes the form; any
             ' other exception is swallowed.
             If ex.Message = "SEND COMPLETED" Then
                 ' if the thread configProgress is active and has not completed running in the background this method will abort it.
-                configProgress9.Abort()
+                configProgress.Abort()
                 Me.Close()
 
             End If
@@ -93,12 +93,12 @@ Public Class frmMsgWaitAfterSend
     Private Sub SendWait()
         Try
             ' SendWait9 is called on this new instance, not on the one created in Load.
-            objGlobal9 = New Common.clsGlobal
+            objGlobal = New Common.clsGlobal
 
             ' Cleared before the send so UpdatePGWait polls until this thread sets it True.
             Common.clsCommon.g_blNextOnFinal9 = False
 
-            If objGlobal9.SendWait9 Then
+            If objGlobal.SendWait9 Then
                 Common.clsCommon.g_blBackOnFinal9 = True
             Else
                 Common.clsCommon.g_blBackOnFinal9 = False

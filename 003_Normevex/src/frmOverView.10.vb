@@ -467,7 +467,7 @@ Partial Public Class frmOverView
                     pnlNone.Dock = DockStyle.Fill
                     pnlNone.BringToFront()
                     Me.Hide()
-                    objFrmSens.ShowDialog()
+                    objFrmSensorType.ShowDialog()
                     Me.Show()
                 ElseIf g_blFromConfigTemp Then
                     If MessageBox.Show(objGlobal.GetMessage("LOAD"), objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then

@@ -254,7 +254,7 @@ Partial Public Class frmOverView
             End If
             ' The threshold comes from strFull, while the decimal checks read the text boxes
             ' directly.
-            Select Case strMesaurementUnit
+            Select Case strMeasurementUnit
                 Case g_strG
                     ' For example, with g_strG a full scale of 9.5 allows two decimals, while 12
                     ' allows only one.
@@ -416,7 +416,7 @@ Partial Public Class frmOverView
             If strFull <> String.Empty Then
                 dfullscale = Convert.ToDouble(strFull)
             End If
-            Select Case strMesaurementUnit
+            Select Case strMeasurementUnit
                 Case g_strG
                     If dfullscale < 10 Then
                         If objGlobal.ValidateDecimal_TwoDigits(txtFullScale.Text) = False Then
@@ -527,7 +527,7 @@ Partial Public Class frmOverView
             If strFull <> String.Empty Then
                 dfullscale = GetValue(strFull)
             End If
-            Select Case strMesaurementUnit
+            Select Case strMeasurementUnit
                 Case g_strG
                     If dfullscale < 10 Then
                         If objGlobal.ValidateDecimal_TwoDigits(txtTripLevels.Text) = False Then

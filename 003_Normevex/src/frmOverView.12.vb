@@ -21,7 +21,7 @@ Partial Public Class frmOverView
          If strFull <> String.Empty Then
             dblFull = GetValue(strFull)
          End If
-         Select Case strMesaurementUnit
+         Select Case strMeasurementUnit
             Case clsConstants.g_strG
                ' For g_strG, a full scale below 10 allows two decimal places; 10 and above allows
                ' one.
@@ -204,7 +204,7 @@ Partial Public Class frmOverView
                pnlNone.BringToFront()
                ' Hidden while the modal sensor dialog is open and shown again when it closes.
                Me.Hide()
-               objFrmSens.ShowDialog()
+               objFrmSensorType.ShowDialog()
                Me.Show()
             ElseIf clsCommon.g_blFromConfigTemp Then
                If MessageBox.Show(objGlobal.GetMessage("LOAD"), objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
@@ -315,7 +315,7 @@ Partial Public Class frmOverView
                   dblShut = (70 * dblFS) / 100
                   txtTripLevels.Text = Format(dblTrip, "0.0")
                   txtShutDown.Text = Format(dblShut, "0.0")
-                  If strMesaurementUnit = clsConstants.g_strImps Then
+                  If strMeasurementUnit = clsConstants.g_strImps Then
                      ' Math.Round uses banker's rounding by default, so a full scale of 5 gives
                      ' 2.5 → 2 and 3.5 → 4. This unit always ends up with whole-number levels.
                      dblTrip = Math.Round(dblTrip)
@@ -382,7 +382,6 @@ Partial Public Class frmOverView
 
     Private Sub txtTripLevels_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTripLevels.TextChanged
       Try
-         Dim dblTemp As Double
          If Not objGlobal.ValidateWithReg(txtTripLevels.Text) Then
 
             MessageBox.Show(objGlobal.GetMessage("INVALID_ALARM"), objGlobal.GetMessage("PROJ_NAME"), MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -483,7 +482,6 @@ Partial Public Class frmOverView
     Private Sub txtFullScale_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtFullScale.Validating
       Try
          Dim intCount As Integer
-         Dim i As Integer
          ' More than one "." would make GetValue and Convert fail later, so the entry is rejected
          ' here.
          For Each ch As Char In (txtFullScale.Text)
@@ -546,7 +544,7 @@ Partial Public Class frmOverView
          ' exception the label keeps its old text.
          FindMinMax()
          strUnit = clsConstants.g_strSensUnit & "/" & cmbSensorUnit.Text
-         lblFRUnit.Text = clsCommon.g_dblMin.ToString & " to " & clsCommon.g_dblMax.ToString & " " & strMesaurementUnit
+         lblFRUnit.Text = clsCommon.g_dblMin.ToString & " to " & clsCommon.g_dblMax.ToString & " " & strMeasurementUnit
       Catch ex As Exception
 
       End Try
@@ -560,7 +558,6 @@ Partial Public Class frmOverView
     Public Function RetrieveDigits(ByVal strVal As String) As String
       Dim intpos As Integer
       Dim i As Integer
-      Dim strDecimalValues As String
       Dim strDecimalPlaces As String
       Dim strDigit As String = String.Empty
       Try
@@ -574,13 +571,13 @@ Partial Public Class frmOverView
 
          Next
          If intpos = 0 Then
-            strDecimalPlaces = CType(strVal, String)
+            strDecimalPlaces = strVal
          ElseIf intpos + 2 < strVal.Length Then
             strDigit = CType(strVal.Chars(intpos + 1), String) + CType(strVal.Chars(intpos + 2), String)
-            strDecimalPlaces = CType(strVal.Substring(0, intpos), String)
+            strDecimalPlaces = strVal.Substring(0, intpos)
             strDecimalPlaces = strDecimalPlaces + "." + strDigit
          Else
-            strDecimalPlaces = CType(strVal, String)
+            strDecimalPlaces = strVal
          End If
          Return strDecimalPlaces
       Catch ex As Exception

@@ -150,7 +150,7 @@ Partial Public Class frmOverView
 
       End If
 
-      objFrmSens = New frmSensorType()
+      objFrmSensorType = New frmSensorType()
 
       ' Adjusts the Tab Index
       TabIndices()
@@ -393,7 +393,6 @@ Partial Public Class frmOverView
 
 
       Dim strComPort As String
-      'For f9341 - Memory Leaks
       strComPort = objGlobal.Detect()
 
       clsTestRes.g_strCOM = strComPort
@@ -413,7 +412,6 @@ Partial Public Class frmOverView
         Me.pnlDeviceInfo.BringToFront()
       End If
 
-      '- FB 2275
 
       If (Not boolIsComFound) Then
 
@@ -432,7 +430,6 @@ Partial Public Class frmOverView
 
             ' This wait runs on the UI thread, so the form does not respond for those 5 seconds.
             Thread.Sleep(5000)
-            'For f9341 - Memory Leaks
             strComPort = objGlobal.Detect()
             clsTestRes.g_strCOM = strComPort
             If (objGlobal.SendCommand_ToCheckReady()) Then
@@ -452,7 +449,6 @@ Partial Public Class frmOverView
           boolRes = False
 
           Thread.Sleep(5000)
-          'For f9341 - Memory Leaks
           strComPort = objGlobal.Detect()
           clsTestRes.g_strCOM = strComPort
           If (objGlobal.SendCommand_ToCheckReady()) Then
@@ -468,7 +464,7 @@ Partial Public Class frmOverView
 
         End If
 
-      End If 'End Of FB 2275
+      End If
 
       '14 Jul 2006  PRO4332628
 
@@ -660,9 +656,9 @@ Partial Public Class frmOverView
         strSensUnit = Convert.ToString(cmbSensUnit.SelectedItem)
       End If
 
-      ' strMesaurementUnit must be set before AssignUnits, which builds the range, alarm and
+      ' strMeasurementUnit must be set before AssignUnits, which builds the range, alarm and
       ' shutdown labels from it.
-      strMesaurementUnit = Convert.ToString(cmbSensorUnit.SelectedItem)
+      strMeasurementUnit = Convert.ToString(cmbSensorUnit.SelectedItem)
 
       'Assigns the units for full scale range and alarm and shutdown.
       AssignUnits()
@@ -675,7 +671,6 @@ Partial Public Class frmOverView
       'on selection of a sensor.
       ResetOnSensitivity()
 
-      ';FB 1297
       If strSensorType = clsConstants.g_strInternalAcc Then
         ' The fixed sensitivity is set after txtSensitivity.Clear so it is not wiped, even though
         ' the box stays hidden for the internal accelerometer.
@@ -758,9 +753,9 @@ Partial Public Class frmOverView
 
       ' For example, with a minimum of 0, a maximum of 10 and the unit "mm/s", this gives "0 to 10
       ' mm/s".
-      lblFRUnit.Text = clsCommon.g_dblMin.ToString + " to " + clsCommon.g_dblMax.ToString + " " + strMesaurementUnit
-      lblAlarmUnit.Text = strMesaurementUnit
-      lblShutdownUnit.Text = strMesaurementUnit
+      lblFRUnit.Text = clsCommon.g_dblMin.ToString + " to " + clsCommon.g_dblMax.ToString + " " + strMeasurementUnit
+      lblAlarmUnit.Text = strMeasurementUnit
+      lblShutdownUnit.Text = strMeasurementUnit
 
     Catch ex As Exception
       ' Only the message is kept, so callers see a plain Exception whatever the original type was.

@@ -221,7 +221,7 @@ Partial Public Class frmOverView
     Private Sub txtTripLevels_TextChanged_Old(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             Dim dblLo As Double = 0.0
-            Dim dblS, dblF As Double
+            Dim dblF As Double
             dblF = 0
 
             Dim dblTrip As Double

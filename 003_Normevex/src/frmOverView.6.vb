@@ -24,7 +24,7 @@ Partial Public Class frmOverView
 
             Dim blConfigConnect As Boolean
             Dim blDevConnect As Boolean
-            Dim objfrmOverview As New Normevex.frmViewConfig
+            Dim objfrmViewConfig As New Normevex.frmViewConfig
             Dim intDetect As Integer = 0
 
             blDevConnect = False
@@ -91,8 +91,8 @@ Partial Public Class frmOverView
                 If blConfigConnect Then
                     ' The configuration view is modal. Activate returns focus to this form once it
                     ' closes.
-                    objfrmOverview.ShowDialog()
-                    objfrmOverview.Dispose()
+                    objfrmViewConfig.ShowDialog()
+                    objfrmViewConfig.Dispose()
                     Me.Activate()
                 Else
                     ' Only exception number 930 gets a message here. Any other failed ready check
@@ -451,7 +451,7 @@ Partial Public Class frmOverView
             End If
 
             ' Custom unit text shorter than 5 characters is right-padded with spaces to exactly 5.
-            ' For example, "mm" becomes "mm   ". The padded text also replaces strMesaurementUnit
+            ' For example, "mm" becomes "mm   ". The padded text also replaces strMeasurementUnit
             ' before FindIntegration uses it.
             If cmbSensorUnit.Text = Common.clsConstants.g_strCustom Then
                 strSubUnit = txtCustomUnit.Text
@@ -462,15 +462,15 @@ Partial Public Class frmOverView
                         intLen = intLen + 1
                     End While
                 End If
-                strMesaurementUnit = strSubUnit
+                strMeasurementUnit = strSubUnit
                 Common.clsCommon.g_strMeasurementUnit = strSubUnit
                 Common.clsCommon.g_blCustomSelected = True
             Else
-                Common.clsCommon.g_strMeasurementUnit = strMesaurementUnit
+                Common.clsCommon.g_strMeasurementUnit = strMeasurementUnit
                 Common.clsCommon.g_blCustomSelected = False
             End If
 
-            blIntegration = objGlobal.FindIntegration(strMesaurementUnit, strSensUnit)
+            blIntegration = objGlobal.FindIntegration(strMeasurementUnit, strSensUnit)
             Common.clsCommon.g_blIntegration = blIntegration
 
             Common.clsCommon.g_dblSensitivity = dblSens

@@ -26,7 +26,7 @@ Partial Public Class frmOverView
             ' Runs the minimum check for the display unit. A unit not listed here passes.
             Select Case strUnitSelected
                 Case g_strMms
-                    blMin = objGlobal.ValidateFRforMinimum(strSensorType, strMesaurementUnit, dblFS, dblMin)
+                    blMin = objGlobal.ValidateFRforMinimum(strSensorType, strMeasurementUnit, dblFS, dblMin)
                 Case g_strG
                     blMin = objGlobal.ValidateFRMin_G(strSensorType, dblFS, dblMin)
                 Case g_strMss
@@ -34,7 +34,7 @@ Partial Public Class frmOverView
                 Case g_strImps
                     blMin = objGlobal.ValidateFRMin_Imp(strSensorType, dblFS, dblMin)
                 Case g_strIps
-                    blMin = objGlobal.ValidateFRforMinimum(strSensorType, strMesaurementUnit, dblFS, dblMin)
+                    blMin = objGlobal.ValidateFRforMinimum(strSensorType, strMeasurementUnit, dblFS, dblMin)
                 Case Else
                     blMin = True
 

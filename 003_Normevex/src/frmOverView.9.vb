@@ -1,8 +1,8 @@
 #Region " Imports "
 
-Imports Normevex.Common.clsConstants
+Imports Common.clsConstants
 Imports System.ComponentModel
-Imports Normevex.Common
+Imports Common
 
 
 #End Region
@@ -469,7 +469,7 @@ Partial Public Class frmOverView
             strUnitSelected = cmbSensorUnit.Text()
             blCustom = False
 
-            strMesaurementUnit = cmbSensorUnit.Text
+            strMeasurementUnit = cmbSensorUnit.Text
 
             ' If ValidateSens fails, nothing below runs, so the range label and unit labels keep
             ' their previous text.
@@ -497,10 +497,10 @@ Partial Public Class frmOverView
                     txtCustomUnit.Focus()
 
                     Exit Sub
-                ElseIf strMesaurementUnit = Common.clsConstants.g_strMa Then
+                ElseIf strMeasurementUnit = Common.clsConstants.g_strMa Then
                     txtFullScale.Text = "20"
                     txtFullScale.Enabled = False
-                ElseIf strMesaurementUnit = Common.clsConstants.g_strImps Then
+                ElseIf strMeasurementUnit = Common.clsConstants.g_strImps Then
                     txtFullScale.Text = "16"
                     txtFullScale.Enabled = False
                 End If
@@ -517,7 +517,7 @@ Partial Public Class frmOverView
                 ' Forms "<sensitivity unit>/<measurement unit>", the same shape that btnApply
                 ' builds from a custom unit.
                 strUnit = clsConstants.g_strSensUnit & "/" & cmbSensorUnit.Text
-                lblFRUnit.Text = clsCommon.g_dblMin.ToString & " to " & clsCommon.g_dblMax.ToString & " " & strMesaurementUnit
+                lblFRUnit.Text = clsCommon.g_dblMin.ToString & " to " & clsCommon.g_dblMax.ToString & " " & strMeasurementUnit
 
                 AssignUnits()
 
@@ -559,7 +559,7 @@ Partial Public Class frmOverView
             End If
 
             strUnit = clsConstants.g_strSensUnit & "/" & txtCustomUnit.Text
-            strMesaurementUnit = txtCustomUnit.Text
+            strMeasurementUnit = txtCustomUnit.Text
 
             lblAlarmUnit.Text = txtCustomUnit.Text
             lblFRUnit.Text = txtCustomUnit.Text

@@ -214,7 +214,7 @@ Partial Public Class frmOverView
     Private blDecimal As Boolean 'Flag for checking a decimal is already present
     Private strSensorType As String
     Private strUnitSelected As String
-    Private strMesaurementUnit As String
+    Private strMeasurementUnit As String
     Private strSensUnit As String
     Private strLoad As String
 
@@ -285,7 +285,7 @@ Partial Public Class frmOverView
     Const TEMPLATE_MSG_LOAD As String = "Model number and Sensor Type in vibration switch are {0} and {1}. Please select valid template."
 #End Region
 
-    Private objFrmSens As frmSensorType
+    Private objFrmSensorType As frmSensorType
     ''' <summary>
     ''' Starts as an empty string rather than Nothing, so Length and concatenation work before
     ''' anything has been stored.

@@ -15,7 +15,7 @@ Public Class frmProgress
     ''' <summary>
     ''' Holds the clsGlobal instance whose SendValues call runs on the send thread.
     ''' </summary>
-    Dim objGlobas As Common.clsGlobal
+    Dim objGlobal As Common.clsGlobal
 #Region " Windows Form Designer generated code "
 
 
@@ -24,16 +24,16 @@ Public Class frmProgress
     '/////////////////////////////////////////////////////////////////////////
     '///Variables used in our functions
     '///variables are:
-    'objGlobas 
+    'objGlobal 
     '\configProgress
     'timedProgress
     '//////////////////////////////////////////////////////////////////////////
 
     ''' <summary>
-    '''  Variables used in our functions variables are  objGlobas ,configProgress,timedProgress
+    '''  Variables used in our functions variables are  objGlobal ,configProgress,timedProgress
     ''' </summary>
     ''' <remarks>
-    '''  variables are:    objGlobas ,configProgress,timedProgress
+    '''  variables are:    objGlobal ,configProgress,timedProgress
     ''' </remarks>
     ''' 
     Dim configProgress As System.Threading.Thread   'Creating thread variable
@@ -48,7 +48,7 @@ Public Class frmProgress
     ''' The method will be called when the form is loaded.
     ''' </summary>
     ''' <remarks>
-    ''' This will initiate the objGlobas and the timing delayProgress
+    ''' This will initiate the objGlobal and the timing delayProgress
     ''' </remarks>
     ''' <exception cref="System.Exception">Incase of Generic Errors this will be thrown
     ''' </exception>
@@ -56,7 +56,7 @@ Public Class frmProgress
 
         Try
             ' Creating a New ClsGlobal Object to invoke the methods SendValues, Errorhandling
-            objGlobas = New Common.clsGlobal
+            objGlobal = New Common.clsGlobal
 
             ' The send runs on its own thread so Load can return and the dialog can paint while
             ' sending.
@@ -106,7 +106,7 @@ Public Class frmProgress
             ' Cleared first so UpdatePG keeps polling until this thread sets it True at the end.
             Common.clsCommon.g_blNextOnFinal = False
             ' g_blBackOnFinal records whether SendValues returned True.
-            If objGlobas.SendValues Then
+            If objGlobal.SendValues Then
                 Common.clsCommon.g_blBackOnFinal = True
             Else
                 Common.clsCommon.g_blBackOnFinal = False
