@@ -15,7 +15,7 @@ tty="$ports/TUSB3410 UART EVM (COM$n)"
 usb="$ports/USB - Serial Port (COM$n)"
 socat "PTY,link=$tty,raw,echo=0" EXEC:"$self --serve" &
 pid=$!
-trap 'kill $pid 2>/dev/null; rm -f "$tty" "$usb"' EXIT
+trap 'kill $pid 2>/dev/null || true; rm -f "$tty" "$usb"' EXIT
 trap exit TERM INT
 while [ ! -e "$tty" ]; do sleep 0.1; done
 ln -sf "$(readlink "$tty")" "$usb"
