@@ -73,7 +73,7 @@ Public Class ConfigTests
         gui.Click("mnuSaveTemp")
         gui.ChooseFile(strFile, "Save")
         Assert.Equal("Template Saved Successfully", gui.Answer("OK"))
-        Assert.False(gui.Editing())
+        Gui.WaitFor(Function() Not gui.Editing())
 
         gui.Click("mnuLoadtemp")
         gui.ChooseFile(strFile, "Open")
